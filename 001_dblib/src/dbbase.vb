@@ -270,6 +270,17 @@ Public Class dbbase
 		End Sub
 	End Structure
 	''' <summary>
+	''' The coding of DBd_type.type_class.
+	''' </summary>
+	Public Enum w_class
+		none = 0
+		num = 1
+		bool = 2
+		dt = 3
+		str = 4
+		bin = 5
+	End Enum
+	''' <summary>
 	''' Column types for SQL Server, keyed by the lower-case type name as the server reports it.
 	''' get_mssql_d_type matches on 型.
 	''' </summary>
