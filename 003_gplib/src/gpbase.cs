@@ -45,10 +45,10 @@ namespace gplib
             cmd_line = Environment.CommandLine;
             if (cmd_line.IndexOf(prog_name) >= 0)
             {
-                // The +1 skips the character right after the name, which is the closing quote or
-                // the separating space, and Trim below removes the rest. So "X\tool.exe" -a gives
-                // -a.
-                cmd_line = cmd_line.Substring(cmd_line.IndexOf(prog_name) + Strings.Len(prog_name) + 1);
+                // Mid is 1-based, so the +2 skips the character right after the name, which is the
+                // closing quote or the separating space, and Trim below removes the rest. So
+                // "X\tool.exe" -a gives -a, and a command line that ends with the name gives "".
+                cmd_line = Strings.Mid(cmd_line, cmd_line.IndexOf(prog_name) + Strings.Len(prog_name) + 2);
                 if (prog_name.IndexOf(".exe", 0) >= 0)
                     prog_name = prog_name.Substring(0, prog_name.IndexOf(".exe", 0));
             }
@@ -59,7 +59,7 @@ namespace gplib
                 if (prog_name.IndexOf(".exe", 0) >= 0)
                     prog_name = prog_name.Substring(0, prog_name.IndexOf(".exe", 0));
                 if (cmd_line.IndexOf(prog_name) >= 0)
-                    cmd_line = cmd_line.Substring(cmd_line.IndexOf(prog_name) + Strings.Len(prog_name) + 1);
+                    cmd_line = Strings.Mid(cmd_line, cmd_line.IndexOf(prog_name) + Strings.Len(prog_name) + 2);
             }
             cmd_line = cmd_line.Trim();
         }
