@@ -334,6 +334,14 @@ Public Class Frmデータ構造参照
         m_status.preitem = password
     End Sub
 
+    Private Sub connectstr_Validating(sender As Object, e As CancelEventArgs) Handles connectstr.Validating
+        ' Only editable in edit mode, where the hand-typed string is kept as it is.
+        If connectstr.Text <> m_DB.connectstr Then
+            m_DB.connectstr = connectstr.Text
+            Disp_DBdef()
+        End If
+    End Sub
+
     Private Sub chb_edit_CheckedChanged(sender As Object, e As EventArgs) Handles chb_edit.CheckedChanged
         ' Disp_DBdef writes chb_edit.Checked, which raises this event again. Comparing with m_DB
         ' first stops that from looping.
