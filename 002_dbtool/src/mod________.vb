@@ -64,6 +64,7 @@ Module Modデータ構造参照
         m_SQLCREATE = ""
         m_SQLINSERT = ""
         m_SQLUPDATE = ""
+        m_SQLSELECT = ""
 
         Call m_data.Init()
         m_data.Filepath = cur_path
