@@ -344,7 +344,7 @@ Public Class dbbase
 		mssql_d_type.Add(work)
 		work.init()
 		work.型 = "datetime"
-		work.Framework型 = "System.Datetime"
+		work.Framework型 = "System.DateTime"
 		work.type_class = 3
 		work.size_spec = 0
 		work.説明 = "YYYY-MM-DD hh:mm:ss"
@@ -504,7 +504,7 @@ Public Class dbbase
 		mssql_d_type.Add(work)
 		work.init()
 		work.型 = "smalldatetime"
-		work.Framework型 = "System.Datetime"
+		work.Framework型 = "System.DateTime"
 		work.type_class = 3
 		work.size_spec = 1
 		work.説明 = "YYYY-MM-DD hh:mm:ss"
@@ -669,7 +669,7 @@ Public Class dbbase
 		msacc_d_type.Add(work)
 		work.init()
 		work.型 = "DATETIME"
-		work.Framework型 = "System.Datetime"
+		work.Framework型 = "System.DateTime"
 		work.type_class = 3
 		work.size_spec = 0
 		work.説明 = "日付型"
@@ -821,7 +821,7 @@ Public Class dbbase
 		oracl_d_type.Add(work)
 		work.init()
 		work.型 = "DATE"
-		work.Framework型 = "System.Datetime"
+		work.Framework型 = "System.DateTime"
 		work.type_class = 3
 		work.size_spec = 0
 		work.説明 = "YYYY-MM-DD"
@@ -911,7 +911,7 @@ Public Class dbbase
 		oracl_d_type.Add(work)
 		work.init()
 		work.型 = "TIMESTAMP"
-		work.Framework型 = "System.Datetime"
+		work.Framework型 = "System.DateTime"
 		work.type_class = 3
 		work.size_spec = 0
 		work.説明 = "YYYY-MM-DD"

@@ -22,11 +22,14 @@ Public Class TypeTableTests
     <InlineData("A", "LONGBINARY", "System.Byte[]", 5)>
     <InlineData("O", "VARCHAR2", "System.String", 4)>
     <InlineData("P", "bigint", "System.Int64", 1)>
+    <InlineData("A", "DATETIME", "System.DateTime", 3)>
     Public Sub Get_DBd_type_uses_the_table_of_the_database_code(code As String, type_name As String, framework As String, type_class As Integer)
         Dim work As DBd_type = get_DBd_type(code, type_name)
         Assert.Equal(type_name, work.型)
         Assert.Equal(framework, work.Framework型)
         Assert.Equal(type_class, work.type_class)
+        ' CSV input checks a value by the class of the column's framework type.
+        Assert.Equal(type_class, get_data_type(work.Framework型).type_class)
     End Sub
 
     <Fact>
