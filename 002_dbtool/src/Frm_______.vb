@@ -168,9 +168,15 @@ Public Class Frmデータ構造参照
 
     Private Sub btn_manual_Click(sender As Object, e As EventArgs) Handles btn_manual.Click
         ' Opens the manual at man_path\prog_name.odt through its file association. Process.Start
-        ' throws when the file or the association is missing.
+        ' throws when the file or the association is missing. Mono opens no document itself, so
+        ' there xdg-open finds the program for it.
         Dim filepath As String = gplib.gpbase.man_path & "\" & gplib.gpbase.prog_name & ".odt"
-        Dim ret As System.Diagnostics.Process = System.Diagnostics.Process.Start(filepath)
+        Dim ret As System.Diagnostics.Process
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            ret = System.Diagnostics.Process.Start("xdg-open", """" & filepath.Replace("\", "/") & """")
+        Else
+            ret = System.Diagnostics.Process.Start(filepath)
+        End If
     End Sub
 
     Private Sub main_tab_Selected(sender As Object, e As TabControlEventArgs) Handles main_tab.Selected
