@@ -3,6 +3,7 @@ Imports dbtool.Modデータ構造参照
 Imports Xunit
 
 Public Class ConnectTests
+    Inherits WindowTest
 
     <Fact>
     Public Sub Connect_with_code_A_lists_the_tables_and_the_next_start_shows_the_saved_settings()
@@ -17,7 +18,6 @@ Public Class ConnectTests
         Assert.Equal(0, form.main_tab.SelectedIndex)
         Assert.Equal(Path.Combine(dir, "sample.db"), form.DBsource.Text)
         Assert.Equal("Driver={Microsoft Access Driver (*.mdb, *.accdb)};DBQ=" & Path.Combine(dir, "sample.db") & ";UID=;PWD=;", form.connectstr.Text)
-        form.Close()
     End Sub
 
     <Fact>
@@ -30,7 +30,6 @@ Public Class ConnectTests
         Click("btn_connect_Click")
         Assert.Equal(1, form.main_tab.SelectedIndex)
         Assert.Equal({"PRODUCT", "ORDERS"}, Texts(form.table_list, 3))
-        form.Close()
     End Sub
 
     <Fact>
@@ -44,7 +43,6 @@ Public Class ConnectTests
         Assert.Contains("Driver Manager", form.mainmsg_lab.Text)
         Assert.Empty(form.table_list.Items)
         Assert.False(File.Exists(Path.Combine(dir, "dbtool.cnfg")))
-        form.Close()
     End Sub
 
     <Theory>
@@ -64,7 +62,6 @@ Public Class ConnectTests
         Assert.Equal(connectstr, form.connectstr.Text)
         Assert.Equal({driver, source, server, server}, {form.odbc_driver.Enabled, form.DBsource.Enabled, form.server_name.Enabled, form.database_name.Enabled})
         Assert.False(form.connectstr.Enabled)
-        form.Close()
     End Sub
 
     <Fact>
@@ -76,7 +73,6 @@ Public Class ConnectTests
         Enter(form.userID, "u")
         Assert.Equal("Driver={SQL Server};DATABASE=typed;", form.connectstr.Text)
         Assert.Equal("Driver={SQL Server};DATABASE=typed;", m_DB.connectstr)
-        form.Close()
     End Sub
 
 End Class

@@ -2,6 +2,7 @@ Imports dbtool.Modデータ構造参照
 Imports Xunit
 
 Public Class StartTests
+    Inherits WindowTest
 
     <Fact>
     Public Sub Without_saved_settings_the_window_opens_on_the_DataBase_tab_with_the_Access_defaults()
@@ -11,7 +12,6 @@ Public Class StartTests
         Assert.Equal("Driver={Microsoft Access Driver (*.mdb, *.accdb)};DBQ=;UID=;PWD=;", form.connectstr.Text)
         Assert.True(form.DBsource.Enabled)
         Assert.False(form.server_name.Enabled)
-        form.Close()
     End Sub
 
 End Class

@@ -1,37 +1,17 @@
-Imports System.Data.Odbc
 Imports System.IO
 Imports dbtool.Modデータ構造参照
 Imports Xunit
 
 Public Class TableTests
-
-    Private Shared Sub SelectTable(form As dbtool.Frmデータ構造参照, name As String)
-        form.table_list.Items.Cast(Of ListViewItem)().First(Function(item) item.SubItems(3).Text = name).Selected = True
-        Application.DoEvents()
-    End Sub
-
-    Private Shared Sub Show(form As dbtool.Frmデータ構造参照, tab As Integer)
-        form.main_tab.SelectedIndex = tab
-        Application.DoEvents()
-    End Sub
+    Inherits WindowTest
 
     <Fact>
     Public Sub Selecting_a_table_fills_its_tabs_and_opens_the_first_100_rows_ordered_by_the_key()
         Dim dir As String = NewFolder()
         Dim form = Connected(dir)
-        ' 100 more rows, added in falling key order.
-        Using dbcn As New OdbcConnection(m_DB.connectstr)
-            dbcn.Open()
-            For id As Integer = 200 To 101 Step -1
-                Using cmd As OdbcCommand = dbcn.CreateCommand()
-                    cmd.CommandText = "INSERT INTO [PRODUCT] ([ID], [NAME]) VALUES (?, 'x')"
-                    cmd.Parameters.AddWithValue("ID", id)
-                    cmd.ExecuteNonQuery()
-                End Using
-            Next
-        End Using
+        AddRows()
 
-        SelectTable(form, "PRODUCT")
+        SelectTable("PRODUCT")
         Assert.Equal({"ID", "NAME"}, Texts(form.index_list, 5))
         Assert.Equal({"0", "1"}, Texts(form.index_list, 1))
         Assert.Equal({"ID", "NAME", "PRICE", "CREATED", "FLAG", "NOTE", "IMAGE"}, Texts(form.column_list, 1))
@@ -52,13 +32,12 @@ Public Class TableTests
         Assert.Equal(100, ids.Length)
         Assert.Equal({"1", "2", "3", "101"}, ids.Take(4))
         Assert.Equal("197", ids.Last())
-        form.Close()
     End Sub
 
     <Fact>
     Public Sub Clear_empties_the_settings_and_every_tab()
         Dim form = Connected(NewFolder())
-        SelectTable(form, "ORDERS")
+        SelectTable("ORDERS")
         Click("btn_clear_Click")
         Assert.Equal("", form.DBsource.Text)
         Assert.Equal("Driver={Microsoft Access Driver (*.mdb, *.accdb)};DBQ=;UID=;PWD=;", form.connectstr.Text)
@@ -68,7 +47,6 @@ Public Class TableTests
         Assert.Empty(form.data_list.Items)
         Assert.Equal({"", "", "", "", ""}, {form.structure_str.Text, form.SQLCREATE.Text, form.SQLINSERT.Text, form.SQLUPDATE.Text, form.SQLSELECT.Text})
         Assert.Equal("*****Data*****", form.main_tab.TabPages(9).Text)
-        form.Close()
     End Sub
 
     <Fact>
@@ -79,19 +57,18 @@ Public Class TableTests
         Raise("table_list_ColumnClick", New ColumnClickEventArgs(3))
         Assert.Equal({"PRODUCT", "ORDERS"}, Texts(form.table_list, 3))
 
-        SelectTable(form, "PRODUCT")
+        SelectTable("PRODUCT")
         ' A list sorts once the user sees its tab.
-        Show(form, 2)
+        ShowTab(2)
         Raise("index_list_ColumnClick", New ColumnClickEventArgs(5))
         Raise("index_list_ColumnClick", New ColumnClickEventArgs(5))
         Assert.Equal({"NAME", "ID"}, Texts(form.index_list, 5))
-        Show(form, 3)
+        ShowTab(3)
         Raise("column_list_ColumnClick", New ColumnClickEventArgs(1))
         Assert.Equal("CREATED", Texts(form.column_list, 1)(0))
-        Show(form, 9)
+        ShowTab(9)
         Raise("data_list_ColumnClick", New ColumnClickEventArgs(2))
         Assert.Equal({"O'Brien の紅茶", "みかん, 温州", "りんご"}, Texts(form.data_list, 2))
-        form.Close()
     End Sub
 
 End Class
