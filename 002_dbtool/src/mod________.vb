@@ -929,6 +929,10 @@ Module Modデータ構造参照
                         str_o = str_o & ")" & Chr(34)
                         str_o = str_o & vbNewLine
                         chk_pk_end = True
+                    ElseIf chk_pk_end = False Then
+                        ' No primary key: the column list closes inside the last column's string.
+                        str_o = str_o.Insert(str_o.Length - 1, ")")
+                        chk_pk_end = True
                     End If
                     str_o = str_o & vbNewLine
                     str_o = str_o & "sql = " & Chr(34)
@@ -945,7 +949,7 @@ Module Modデータ構造参照
             End If
 
         Else
-            str_o = str_o & ")"
+            str_o = str_o.Insert(str_o.Length - 1, ")")
 
         End If
 
@@ -1000,7 +1004,7 @@ Module Modデータ構造参照
                     ElseIf type.type_class = w_class.dt Then
                         str_o = str_o & "'" & Chr(34) & " & "
                         str_o = str_o & "oneline." & column.C_COLUMN_NAME
-                        str_o = str_o & " & " & Chr(34) & ".ToString'" & Chr(34)
+                        str_o = str_o & ".ToString & " & Chr(34) & "'" & Chr(34)
                     ElseIf type.type_class = w_class.str Then
                         str_o = str_o & "'" & Chr(34) & " & "
                         str_o = str_o & "oneline." & column.C_COLUMN_NAME
@@ -1009,7 +1013,7 @@ Module Modデータ構造参照
                         str_o = str_o & Chr(34) & " & "
                         str_o = str_o & Chr(34) & "0x" & Chr(34) & " & "
                         str_o = str_o & "oneline." & column.C_COLUMN_NAME
-                        str_o = str_o & ".ToString(x) & " & Chr(34)
+                        str_o = str_o & ".ToString(x)"
                     End If
 
                 End If
@@ -1057,7 +1061,7 @@ Module Modデータ構造参照
                     ElseIf type.type_class = w_class.dt Then
                         str_o = str_o & "'" & Chr(34) & " & "
                         str_o = str_o & "oneline." & column.C_COLUMN_NAME
-                        str_o = str_o & " & " & Chr(34) & ".ToString'" & Chr(34)
+                        str_o = str_o & ".ToString & " & Chr(34) & "'" & Chr(34)
                     ElseIf type.type_class = w_class.str Then
                         str_o = str_o & "'" & Chr(34) & " & "
                         str_o = str_o & "oneline." & column.C_COLUMN_NAME
@@ -1066,7 +1070,7 @@ Module Modデータ構造参照
                         str_o = str_o & Chr(34) & " & "
                         str_o = str_o & Chr(34) & "0x" & Chr(34) & " & "
                         str_o = str_o & "oneline." & column.C_COLUMN_NAME
-                        str_o = str_o & ".ToString(x) & " & Chr(34)
+                        str_o = str_o & ".ToString(x)"
                     End If
                 End If
             Next
@@ -1108,7 +1112,7 @@ Module Modデータ構造参照
                         ElseIf type_chk.type_class = w_class.dt Then
                             str_o = str_o & "'" & Chr(34) & " & "
                             str_o = str_o & "oneline." & column_chk.C_COLUMN_NAME
-                            str_o = str_o & " & " & Chr(34) & ".ToString'" & Chr(34)
+                            str_o = str_o & ".ToString & " & Chr(34) & "'" & Chr(34)
                         ElseIf type_chk.type_class = w_class.str Then
                             str_o = str_o & "'" & Chr(34) & " & "
                             str_o = str_o & "oneline." & column_chk.C_COLUMN_NAME
@@ -1117,7 +1121,7 @@ Module Modデータ構造参照
                             str_o = str_o & Chr(34) & " & "
                             str_o = str_o & Chr(34) & "0x" & Chr(34) & " & "
                             str_o = str_o & "oneline." & column_chk.C_COLUMN_NAME
-                            str_o = str_o & ".ToString(x) & " & Chr(34)
+                            str_o = str_o & ".ToString(x)"
                         End If
                         cnt_pk = cnt_pk + 1
                     End If
@@ -1200,7 +1204,7 @@ Module Modデータ構造参照
                         ElseIf type_chk.type_class = w_class.dt Then
                             str_o = str_o & "'" & Chr(34) & " & "
                             str_o = str_o & "oneline." & column_chk.C_COLUMN_NAME
-                            str_o = str_o & " & " & Chr(34) & ".ToString'" & Chr(34)
+                            str_o = str_o & ".ToString & " & Chr(34) & "'" & Chr(34)
                         ElseIf type_chk.type_class = w_class.str Then
                             str_o = str_o & "'" & Chr(34) & " & "
                             str_o = str_o & "oneline." & column_chk.C_COLUMN_NAME
@@ -1209,7 +1213,7 @@ Module Modデータ構造参照
                             str_o = str_o & Chr(34) & " & "
                             str_o = str_o & Chr(34) & "0x" & Chr(34) & " & "
                             str_o = str_o & "oneline." & column_chk.C_COLUMN_NAME
-                            str_o = str_o & ".ToString(x) & " & Chr(34)
+                            str_o = str_o & ".ToString(x)"
                         End If
 
                         rec_cnt = rec_cnt + 1
