@@ -1,3 +1,4 @@
+Imports System.Data.Odbc
 Imports System.IO
 Imports dbtool.Modデータ構造参照
 Imports Xunit
@@ -25,6 +26,11 @@ Public Class TableTests
         Assert.StartsWith("sql = ""UPDATE [PRODUCT] SET""", form.SQLUPDATE.Text)
         Assert.Contains("sql = sql & "" WHERE [PRODUCT].[ID] = "" & oneline.ID.ToString", form.SQLUPDATE.Text)
         Assert.StartsWith("sql = ""SELECT""", form.SQLSELECT.Text)
+        ' Date and binary values close their string literals.
+        Assert.Contains("sql = sql & "",'"" & oneline.CREATED.ToString & ""'""" & vbNewLine, form.SQLINSERT.Text)
+        Assert.Contains("sql = sql & "","" & ""0x"" & oneline.IMAGE.ToString(x)" & vbNewLine, form.SQLINSERT.Text)
+        Assert.Contains("sql = sql & "",[CREATED] = '"" & oneline.CREATED.ToString & ""'""" & vbNewLine, form.SQLUPDATE.Text)
+        Assert.Contains("sql = sql & "",[IMAGE] = "" & ""0x"" & oneline.IMAGE.ToString(x)" & vbNewLine, form.SQLUPDATE.Text)
 
         Assert.Equal(9, form.main_tab.SelectedIndex)
         Assert.Equal("PRODUCT", form.main_tab.TabPages(9).Text)
@@ -32,6 +38,35 @@ Public Class TableTests
         Assert.Equal(100, ids.Length)
         Assert.Equal({"1", "2", "3", "101"}, ids.Take(4))
         Assert.Equal("197", ids.Last())
+    End Sub
+
+    <Fact>
+    Public Sub SQL_CREATE_closes_the_column_list_of_a_table_without_a_primary_key()
+        Dim dir As String = NewFolder()
+        Dim connectstr As String = NewSampleDatabase(dir)
+        Using dbcn As New OdbcConnection(connectstr)
+            dbcn.Open()
+            For Each statement As String In {"CREATE TABLE NOKEY (A INTEGER, V INTEGER)", "CREATE TABLE IDXONLY (A INTEGER, V INTEGER)", "CREATE INDEX IDX_V ON IDXONLY (V)"}
+                Using cmd As New OdbcCommand(statement, dbcn)
+                    cmd.ExecuteNonQuery()
+                End Using
+            Next
+        End Using
+        Dim form = Start(dir)
+        Enter(form.DBsource, Path.Combine(dir, "sample.db"))
+        Click("btn_connect_Click")
+
+        SelectTable("NOKEY")
+        Assert.Equal(
+            "sql = ""CREATE TABLE [NOKEY] (""" & vbNewLine &
+            "sql = sql & ""[A] INTEGER""" & vbNewLine &
+            "sql = sql & "",[V] INTEGER)""" & vbNewLine, form.SQLCREATE.Text)
+        SelectTable("IDXONLY")
+        Assert.StartsWith(
+            "sql = ""CREATE TABLE [IDXONLY] (""" & vbNewLine &
+            "sql = sql & ""[A] INTEGER""" & vbNewLine &
+            "sql = sql & "",[V] INTEGER)""" & vbNewLine &
+            "sql = ""CREATE INDEX [IDX_V] On IDXONLY ([V])""", form.SQLCREATE.Text)
     End Sub
 
     <Fact>
