@@ -738,6 +738,335 @@ Public Class dbbase
 		Dim work As New DBd_type
 		mysql_d_type.Clear()
 
+		work.型 = "BIGINT"
+		work.Framework型 = "System.Int64"
+		work.type_class = 1
+		work.size_spec = 0
+		work.説明 = "8バイト符号付き整数"
+		work.サイズ = "64bit固定"
+		work.範囲 = "-9,223,372,036,854,775,808～9,223,372,036,854,775,807"
+		work.初期値 = "0"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "BIGINT UNSIGNED"
+		work.Framework型 = "System.Decimal"
+		work.type_class = 1
+		work.size_spec = 0
+		work.説明 = "8バイト符号なし整数"
+		work.サイズ = "64bit固定"
+		work.範囲 = "0～18,446,744,073,709,551,615"
+		work.初期値 = "0"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "BINARY"
+		work.Framework型 = "System.Byte[]"
+		work.type_class = 5
+		work.size_spec = 1
+		work.説明 = "固定長バイナリ"
+		work.サイズ = "Byte数指定"
+		work.範囲 = "最大255Byte"
+		work.初期値 = "0x00"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "BIT"
+		work.Framework型 = "System.Boolean"
+		work.type_class = 2
+		work.size_spec = 0
+		work.説明 = "論理型"
+		work.サイズ = "1bit"
+		work.範囲 = "False or True"
+		work.初期値 = "False"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "BLOB"
+		work.Framework型 = "System.Byte[]"
+		work.type_class = 5
+		work.size_spec = 0
+		work.説明 = "バイナリ"
+		work.サイズ = "最大65,535Byte　桁数指定なし"
+		work.範囲 = ""
+		work.初期値 = "0x00"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "CHAR"
+		work.Framework型 = "System.String"
+		work.type_class = 4
+		work.size_spec = 1
+		work.説明 = "固定長文字列"
+		work.サイズ = "文字数指定"
+		work.範囲 = "最大255文字"
+		work.初期値 = "''"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "DATE"
+		work.Framework型 = "System.DateTime"
+		work.type_class = 3
+		work.size_spec = 0
+		work.説明 = "YYYY-MM-DD"
+		work.サイズ = "3Byte固定"
+		work.範囲 = "1000-01-01～9999-12-31"
+		work.初期値 = "''"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "DATETIME"
+		work.Framework型 = "System.DateTime"
+		work.type_class = 3
+		work.size_spec = 0
+		work.説明 = "YYYY-MM-DD hh:mm:ss"
+		work.サイズ = "8Byte固定"
+		work.範囲 = "1000-01-01 00:00:00～9999-12-31 23:59:59"
+		work.初期値 = "''"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "DECIMAL"
+		work.Framework型 = "System.Decimal"
+		work.type_class = 1
+		work.size_spec = 1
+		work.説明 = "10進数型"
+		work.サイズ = "既定10桁　桁数指定あり"
+		work.範囲 = "最大65桁"
+		work.初期値 = "0"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "DOUBLE"
+		work.Framework型 = "System.Double"
+		work.type_class = 1
+		work.size_spec = 0
+		work.説明 = "倍精度浮動小数点型"
+		work.サイズ = "8byte固定　桁数指定なし"
+		work.範囲 = "負-1.7976931348623157E+308～-2.2250738585072014E-308 正2.2250738585072014E-308～1.7976931348623157E+308"
+		work.初期値 = "0"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "ENUM"
+		work.Framework型 = "System.String"
+		work.type_class = 4
+		work.size_spec = 0
+		work.説明 = "列挙型"
+		work.サイズ = "値の一覧から1つ"
+		work.範囲 = "最大65,535要素"
+		work.初期値 = "''"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "FLOAT"
+		work.Framework型 = "System.Single"
+		work.type_class = 1
+		work.size_spec = 0
+		work.説明 = "単精度浮動小数点型"
+		work.サイズ = "4byte固定　桁数指定なし"
+		work.範囲 = "負-3.402823466E+38～-1.175494351E-38 正1.175494351E-38～3.402823466E+38"
+		work.初期値 = "0"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "INT"
+		work.Framework型 = "System.Int32"
+		work.type_class = 1
+		work.size_spec = 0
+		work.説明 = "4バイト符号付き整数"
+		work.サイズ = "32bit固定"
+		work.範囲 = "-2,147,483,648～2,147,483,647"
+		work.初期値 = "0"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "INT UNSIGNED"
+		work.Framework型 = "System.Int64"
+		work.type_class = 1
+		work.size_spec = 0
+		work.説明 = "4バイト符号なし整数"
+		work.サイズ = "32bit固定"
+		work.範囲 = "0～4,294,967,295"
+		work.初期値 = "0"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "LONGBLOB"
+		work.Framework型 = "System.Byte[]"
+		work.type_class = 5
+		work.size_spec = 0
+		work.説明 = "バイナリ"
+		work.サイズ = "最大4GByte　桁数指定なし"
+		work.範囲 = ""
+		work.初期値 = "0x00"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "LONGTEXT"
+		work.Framework型 = "System.String"
+		work.type_class = 4
+		work.size_spec = 0
+		work.説明 = "文字列型"
+		work.サイズ = "最大4GByte　桁数指定なし"
+		work.範囲 = ""
+		work.初期値 = "''"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "MEDIUMBLOB"
+		work.Framework型 = "System.Byte[]"
+		work.type_class = 5
+		work.size_spec = 0
+		work.説明 = "バイナリ"
+		work.サイズ = "最大16MByte　桁数指定なし"
+		work.範囲 = ""
+		work.初期値 = "0x00"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "MEDIUMINT"
+		work.Framework型 = "System.Int32"
+		work.type_class = 1
+		work.size_spec = 0
+		work.説明 = "3バイト符号付き整数"
+		work.サイズ = "24bit固定"
+		work.範囲 = "-8,388,608～8,388,607"
+		work.初期値 = "0"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "MEDIUMINT UNSIGNED"
+		work.Framework型 = "System.Int64"
+		work.type_class = 1
+		work.size_spec = 0
+		work.説明 = "3バイト符号なし整数"
+		work.サイズ = "24bit固定"
+		work.範囲 = "0～16,777,215"
+		work.初期値 = "0"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "MEDIUMTEXT"
+		work.Framework型 = "System.String"
+		work.type_class = 4
+		work.size_spec = 0
+		work.説明 = "文字列型"
+		work.サイズ = "最大16MByte　桁数指定なし"
+		work.範囲 = ""
+		work.初期値 = "''"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "SET"
+		work.Framework型 = "System.String"
+		work.type_class = 4
+		work.size_spec = 0
+		work.説明 = "集合型"
+		work.サイズ = "値の一覧から0個以上"
+		work.範囲 = "最大64要素"
+		work.初期値 = "''"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "SMALLINT"
+		work.Framework型 = "System.Int16"
+		work.type_class = 1
+		work.size_spec = 0
+		work.説明 = "2バイト符号付き整数"
+		work.サイズ = "16bit固定"
+		work.範囲 = "-32,768～32,767"
+		work.初期値 = "0"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "SMALLINT UNSIGNED"
+		work.Framework型 = "System.Int32"
+		work.type_class = 1
+		work.size_spec = 0
+		work.説明 = "2バイト符号なし整数"
+		work.サイズ = "16bit固定"
+		work.範囲 = "0～65,535"
+		work.初期値 = "0"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "TEXT"
+		work.Framework型 = "System.String"
+		work.type_class = 4
+		work.size_spec = 0
+		work.説明 = "文字列型"
+		work.サイズ = "最大65,535Byte　桁数指定なし"
+		work.範囲 = ""
+		work.初期値 = "''"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "TIME"
+		work.Framework型 = "System.TimeSpan"
+		work.type_class = 3
+		work.size_spec = 0
+		work.説明 = "hh:mm:ss"
+		work.サイズ = "3Byte固定"
+		work.範囲 = "-838:59:59～838:59:59"
+		work.初期値 = "''"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "TIMESTAMP"
+		work.Framework型 = "System.DateTime"
+		work.type_class = 3
+		work.size_spec = 0
+		work.説明 = "YYYY-MM-DD hh:mm:ss"
+		work.サイズ = "4Byte固定"
+		work.範囲 = "1970-01-01 00:00:01～2038-01-19 03:14:07 (UTC)"
+		work.初期値 = "''"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "TINYBLOB"
+		work.Framework型 = "System.Byte[]"
+		work.type_class = 5
+		work.size_spec = 0
+		work.説明 = "バイナリ"
+		work.サイズ = "最大255Byte　桁数指定なし"
+		work.範囲 = ""
+		work.初期値 = "0x00"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "TINYINT"
+		work.Framework型 = "System.Int16"
+		work.type_class = 1
+		work.size_spec = 0
+		work.説明 = "1バイト符号付き整数"
+		work.サイズ = "8bit固定"
+		work.範囲 = "-128～127"
+		work.初期値 = "0"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "TINYINT UNSIGNED"
+		work.Framework型 = "System.Byte"
+		work.type_class = 1
+		work.size_spec = 0
+		work.説明 = "1バイト符号なし整数"
+		work.サイズ = "8bit固定"
+		work.範囲 = "0～255"
+		work.初期値 = "0"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "TINYTEXT"
+		work.Framework型 = "System.String"
+		work.type_class = 4
+		work.size_spec = 0
+		work.説明 = "文字列型"
+		work.サイズ = "最大255Byte　桁数指定なし"
+		work.範囲 = ""
+		work.初期値 = "''"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "VARBINARY"
+		work.Framework型 = "System.Byte[]"
+		work.type_class = 5
+		work.size_spec = 1
+		work.説明 = "可変長バイナリ"
+		work.サイズ = "Byte数指定"
+		work.範囲 = "最大65,535Byte"
+		work.初期値 = "0x00"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "VARCHAR"
+		work.Framework型 = "System.String"
+		work.type_class = 4
+		work.size_spec = 1
+		work.説明 = "可変長文字列"
+		work.サイズ = "文字数指定"
+		work.範囲 = "最大65,535Byte"
+		work.初期値 = "''"
+		mysql_d_type.Add(work)
+		work.init()
+		work.型 = "YEAR"
+		work.Framework型 = "System.Int32"
+		work.type_class = 1
+		work.size_spec = 0
+		work.説明 = "年"
+		work.サイズ = "1Byte固定"
+		work.範囲 = "1901～2155"
+		work.初期値 = "0"
+		mysql_d_type.Add(work)
 	End Sub
 	Public Shared Function get_mysql_d_type(型 As String) As DBd_type
 		Dim work As New DBd_type

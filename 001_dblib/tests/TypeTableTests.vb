@@ -21,6 +21,7 @@ Public Class TypeTableTests
     <InlineData("A", "BIT", "System.Boolean", 2)>
     <InlineData("A", "LONGBINARY", "System.Byte[]", 5)>
     <InlineData("O", "VARCHAR2", "System.String", 4)>
+    <InlineData("M", "INT", "System.Int32", 1)>
     <InlineData("P", "bigint", "System.Int64", 1)>
     <InlineData("A", "DATETIME", "System.DateTime", 3)>
     Public Sub Get_DBd_type_uses_the_table_of_the_database_code(code As String, type_name As String, framework As String, type_class As Integer)
