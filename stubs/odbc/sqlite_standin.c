@@ -81,20 +81,22 @@ SQLRETURN SQL_API SQLDriverConnect(SQLHDBC hdbc, SQLHWND hwnd, SQLCHAR *connIn, 
     return ret;
 }
 
-SQLRETURN SQL_API SQLExecDirect(SQLHSTMT stmt, SQLCHAR *query, SQLINTEGER queryLen)
+/* SQLExecDirect and SQLPrepare take the same arguments and run the rewritten text. */
+static SQLRETURN next_with_top_rewritten(const char *function, SQLHSTMT stmt, SQLCHAR *query, SQLINTEGER queryLen)
 {
-    SQLRETURN (*next)(SQLHSTMT, SQLCHAR *, SQLINTEGER) = dlsym(RTLD_NEXT, "SQLExecDirect");
+    SQLRETURN (*next)(SQLHSTMT, SQLCHAR *, SQLINTEGER) = dlsym(RTLD_NEXT, function);
     char *text = rewrite_top(query, queryLen);
     SQLRETURN ret = next(stmt, (SQLCHAR *) text, SQL_NTS);
     free(text);
     return ret;
 }
 
+SQLRETURN SQL_API SQLExecDirect(SQLHSTMT stmt, SQLCHAR *query, SQLINTEGER queryLen)
+{
+    return next_with_top_rewritten("SQLExecDirect", stmt, query, queryLen);
+}
+
 SQLRETURN SQL_API SQLPrepare(SQLHSTMT stmt, SQLCHAR *query, SQLINTEGER queryLen)
 {
-    SQLRETURN (*next)(SQLHSTMT, SQLCHAR *, SQLINTEGER) = dlsym(RTLD_NEXT, "SQLPrepare");
-    char *text = rewrite_top(query, queryLen);
-    SQLRETURN ret = next(stmt, (SQLCHAR *) text, SQL_NTS);
-    free(text);
-    return ret;
+    return next_with_top_rewritten("SQLPrepare", stmt, query, queryLen);
 }
