@@ -82,20 +82,26 @@ Public Class DataTests
         Assert.Equal({"3"}, Texts(form.data_list, 1))
     End Sub
 
+    ''' <summary>Reads a CSV file of these lines into PRODUCT, answering the dialogs that follow.</summary>
+    Private Shared Sub Import(dir As String, lines As String(), ParamArray afterwards() As Action(Of Form))
+        Dim file As String = Path.Combine(dir, "in.csv")
+        IO.File.WriteAllLines(file, lines)
+        Enter(mainform.FilePath, dir)
+        Answer(ChooseFile(file))
+        Answer(afterwards)
+        Click("btn_CSV入力_Click")
+    End Sub
+
     <Fact>
     Public Sub CSV_input_updates_rows_with_a_known_key_inserts_the_others_and_skips_bad_values()
         Dim dir As String = NewFolder()
         Dim form = Connected(dir)
         SelectTable("PRODUCT")
-        Dim file As String = Path.Combine(dir, "in.csv")
-        Enter(form.FilePath, dir)
-        IO.File.WriteAllLines(file, {
+        Import(dir, {
             "ID,NAME,PRICE,CREATED,FLAG",
             "1,""りんご, 改"",150,2024-05-06 07:08:09,1",
             "9,""ぶどう"",500,2024-08-01 12:00:00,0",
             "10,""bad"",abc,2024-08-01 12:00:00,0"})
-        Answer(ChooseFile(file))
-        Click("btn_CSV入力_Click")
         Assert.Equal({"1", "2", "3", "9"}, Texts(form.data_list, 1))
         Assert.Equal({"りんご, 改", "みかん, 温州", "O'Brien の紅茶", "ぶどう"}, Texts(form.data_list, 2))
         Assert.Equal({"150", "80", "300.5", "500"}, Texts(form.data_list, 3))
@@ -106,17 +112,9 @@ Public Class DataTests
         Dim dir As String = NewFolder()
         Dim form = Connected(dir)
         SelectTable("PRODUCT")
-        Dim file As String = Path.Combine(dir, "in.csv")
-        Enter(form.FilePath, dir)
-
-        IO.File.WriteAllLines(file, {"ID,NOSUCH", "1,x"})
-        Answer(ChooseFile(file), Press(DialogResult.OK))
-        Click("btn_CSV入力_Click")
+        Import(dir, {"ID,NOSUCH", "1,x"}, Press(DialogResult.OK))
         Assert.Equal("テキストデータにテーブルに無い項目があるため処理できません", LastMessage)
-
-        IO.File.WriteAllLines(file, {"NAME,PRICE", "x,1"})
-        Answer(ChooseFile(file), Press(DialogResult.OK))
-        Click("btn_CSV入力_Click")
+        Import(dir, {"NAME,PRICE", "x,1"}, Press(DialogResult.OK))
         Assert.Equal("テキストデータにプライマリキーが無いため処理できません", LastMessage)
         Assert.Equal({"りんご", "みかん, 温州", "O'Brien の紅茶"}, Texts(form.data_list, 2))
     End Sub
