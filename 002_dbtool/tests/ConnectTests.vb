@@ -65,6 +65,18 @@ Public Class ConnectTests
     End Sub
 
     <Fact>
+    Public Sub A_file_dropped_on_the_data_source_becomes_the_data_source()
+        Dim form = Start(NewFolder())
+        Dim files As New DataObject(DataFormats.FileDrop, New String() {"/data/first.accdb", "/data/second.mdb"})
+        Dim drag As New DragEventArgs(files, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
+        Raise("DBsource_DragEnter", drag)
+        Assert.Equal(DragDropEffects.Copy, drag.Effect)
+        Raise("DBsource_DragDrop", drag)
+        Assert.Equal("/data/first.accdb", form.DBsource.Text)
+        Assert.Equal("Driver={Microsoft Access Driver (*.mdb, *.accdb)};DBQ=/data/first.accdb;UID=;PWD=;", form.connectstr.Text)
+    End Sub
+
+    <Fact>
     Public Sub Edit_mode_keeps_a_hand_typed_connection_string()
         Dim form = Start(NewFolder())
         form.chb_edit.Checked = True
