@@ -27,15 +27,18 @@ Public Module Standin
         ready = True
     End Sub
 
-    ''' <summary>The Access connection string of a new database file made from sample.sql.</summary>
-    Public Function NewSampleDatabase(dir As String) As String
+    ''' <summary>
+    ''' The Access connection string of a new database file made from sample.sql and then the given
+    ''' statements.
+    ''' </summary>
+    Public Function NewSampleDatabase(dir As String, ParamArray statements() As String) As String
         Prepare()
         Dim file As String = Path.Combine(dir, "sample.db")
         Dim connectstr As String = "Driver={Microsoft Access Driver (*.mdb, *.accdb)};DBQ=" & file & ";UID=;PWD=;"
         Dim sql As String = IO.File.ReadAllText(Path.Combine(RepoRoot(), "stubs", "odbc", "sample.sql"))
         Using dbcn As New OdbcConnection(connectstr)
             dbcn.Open()
-            For Each statement As String In sql.Split({";" & vbLf}, StringSplitOptions.RemoveEmptyEntries)
+            For Each statement As String In sql.Split({";" & vbLf}, StringSplitOptions.RemoveEmptyEntries).Concat(statements)
                 If statement.Trim() <> "" Then
                     Using cmd As OdbcCommand = dbcn.CreateCommand()
                         cmd.CommandText = statement

@@ -41,9 +41,9 @@ Public Module Program
         Return mainform
     End Function
 
-    ''' <summary>Starts on a new copy of the sample database and connects to it with code A.</summary>
-    Public Function Connected(dir As String) As Frmデータ構造参照
-        NewSampleDatabase(dir)
+    ''' <summary>Starts on a new copy of the sample database, with these statements run on it, and connects with code A.</summary>
+    Public Function Connected(dir As String, ParamArray statements() As String) As Frmデータ構造参照
+        NewSampleDatabase(dir, statements)
         Start(dir)
         Enter(mainform.DBsource, Path.Combine(dir, "sample.db"))
         Click("btn_connect_Click")

@@ -1,4 +1,3 @@
-Imports System.Data.Odbc
 Imports System.IO
 Imports dbtool.Modデータ構造参照
 Imports Xunit
@@ -42,20 +41,7 @@ Public Class TableTests
 
     <Fact>
     Public Sub SQL_CREATE_closes_the_column_list_of_a_table_without_a_primary_key()
-        Dim dir As String = NewFolder()
-        Dim connectstr As String = NewSampleDatabase(dir)
-        Using dbcn As New OdbcConnection(connectstr)
-            dbcn.Open()
-            For Each statement As String In {"CREATE TABLE NOKEY (A INTEGER, V INTEGER)", "CREATE TABLE IDXONLY (A INTEGER, V INTEGER)", "CREATE INDEX IDX_V ON IDXONLY (V)"}
-                Using cmd As New OdbcCommand(statement, dbcn)
-                    cmd.ExecuteNonQuery()
-                End Using
-            Next
-        End Using
-        Dim form = Start(dir)
-        Enter(form.DBsource, Path.Combine(dir, "sample.db"))
-        Click("btn_connect_Click")
-
+        Dim form = Connected(NewFolder(), "CREATE TABLE NOKEY (A INTEGER, V INTEGER)", "CREATE TABLE IDXONLY (A INTEGER, V INTEGER)", "CREATE INDEX IDX_V ON IDXONLY (V)")
         SelectTable("NOKEY")
         Assert.Equal(
             "sql = ""CREATE TABLE [NOKEY] (""" & vbNewLine &
