@@ -636,6 +636,7 @@ Public Class Frmデータ構造参照
     End Sub
     Private Sub Disp_tables()
         Dim db_table As DB_table
+        table_list_sortpreset()
         table_list.Items.Clear()
         If m_table.Count > 0 Then
             For i = 0 To m_table.Count - 1
@@ -656,6 +657,7 @@ Public Class Frmデータ構造参照
     End Sub
     Private Sub Disp_indexes()
         Dim db_index As DB_index
+        index_list_sortpreset()
         index_list.Items.Clear()
         If m_index.Count > 0 Then
             For i = 0 To m_index.Count - 1
@@ -672,6 +674,7 @@ Public Class Frmデータ構造参照
     End Sub
     Private Sub Disp_columns()
         Dim db_column As DB_column
+        column_list_sortpreset()
         column_list.Items.Clear()
         If m_column.Count > 0 Then
             For i = 0 To m_column.Count - 1
@@ -702,6 +705,7 @@ Public Class Frmデータ構造参照
         SQLSELECT.Text = m_SQLSELECT
     End Sub
     Private Sub Disp_data()
+        data_list_sortpreset()
         data_list.Columns.Clear()
         data_list.Items.Clear()
         If m_tablename <> "" Then

@@ -90,6 +90,17 @@ Public Class TableTests
         ShowTab(9)
         Raise("data_list_ColumnClick", New ColumnClickEventArgs(2))
         Assert.Equal({"O'Brien の紅茶", "みかん, 温州", "りんご"}, Texts(form.data_list, 2))
+
+        ' Sorted lists are filled again in No. order, and a header click sorts them as before.
+        Click("btn_検索_Click")
+        Assert.Equal({"1", "2", "3"}, Texts(form.data_list, 1))
+        SelectTable("ORDERS")
+        Assert.Equal({"ORDER_NO"}, Texts(form.index_list, 5))
+        Assert.Equal("ORDER_NO", Texts(form.column_list, 1)(0))
+        Click("btn_connect_Click")
+        Assert.Equal({"PRODUCT", "ORDERS"}, Texts(form.table_list, 3))
+        Raise("table_list_ColumnClick", New ColumnClickEventArgs(3))
+        Assert.Equal({"ORDERS", "PRODUCT"}, Texts(form.table_list, 3))
     End Sub
 
 End Class
