@@ -636,8 +636,8 @@ Public Class Frmデータ構造参照
     End Sub
     Private Sub Disp_tables()
         Dim db_table As DB_table
-        table_list_sortpreset()
         table_list.Items.Clear()
+        table_list_sortpreset()
         If m_table.Count > 0 Then
             For i = 0 To m_table.Count - 1
                 db_table = m_table.Item(i)
@@ -657,8 +657,8 @@ Public Class Frmデータ構造参照
     End Sub
     Private Sub Disp_indexes()
         Dim db_index As DB_index
-        index_list_sortpreset()
         index_list.Items.Clear()
+        index_list_sortpreset()
         If m_index.Count > 0 Then
             For i = 0 To m_index.Count - 1
                 db_index = m_index.Item(i)
@@ -674,8 +674,8 @@ Public Class Frmデータ構造参照
     End Sub
     Private Sub Disp_columns()
         Dim db_column As DB_column
-        column_list_sortpreset()
         column_list.Items.Clear()
+        column_list_sortpreset()
         If m_column.Count > 0 Then
             For i = 0 To m_column.Count - 1
                 db_column = m_column.Item(i)
@@ -705,9 +705,9 @@ Public Class Frmデータ構造参照
         SQLSELECT.Text = m_SQLSELECT
     End Sub
     Private Sub Disp_data()
-        data_list_sortpreset()
         data_list.Columns.Clear()
         data_list.Items.Clear()
+        data_list_sortpreset()
         If m_tablename <> "" Then
             Dim db_column As DB_column
             Dim db_type As DBd_type
