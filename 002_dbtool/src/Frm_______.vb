@@ -445,6 +445,14 @@ Public Class Frmデータ構造参照
         data_listViewItemSorter.Column = e.Column
         data_list.Sort()
     End Sub
+    Private Sub list_VisibleChanged(sender As Object, e As EventArgs) Handles table_list.VisibleChanged, index_list.VisibleChanged, column_list.VisibleChanged, data_list.VisibleChanged
+        ' Mono leaves the header of a list filled while its tab was hidden behind the rows; a header style change lays it out again.
+        Dim list As ListView = DirectCast(sender, ListView)
+        If list.Visible AndAlso Environment.OSVersion.Platform = PlatformID.Unix Then
+            list.HeaderStyle = ColumnHeaderStyle.None
+            list.HeaderStyle = ColumnHeaderStyle.Clickable
+        End If
+    End Sub
     ''' <summary>
     ''' Click, not CheckedChanged, so setting Checked from Disp_data_conditions does not re-enter
     ''' here. The two mode flags are kept opposite to each other.
