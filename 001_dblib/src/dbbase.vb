@@ -204,7 +204,7 @@ Public Class dbbase
 		data_type.Add(work)
 		work.init()
 		work.型 = "ULong"
-		work.Framework型 = "System.Uint64"
+		work.Framework型 = "System.UInt64"
 		work.type_class = 1
 		work.説明 = "符号なし整数"
 		work.サイズ = "64bit"
@@ -230,8 +230,8 @@ Public Class dbbase
 		Dim ix As Integer
 		d_type_init()
 		work.init()
-		' With an empty list the loop is skipped, and the result is the init value: empty strings
-		' and a type_class of 0.
+		' With an empty list, or a name that no entry has, the result is the init value: empty
+		' strings and a type_class of 0.
 		If data_type.Count > 0 Then
 			For ix = 0 To data_type.Count - 1
 				work = data_type.Item(ix)
@@ -241,6 +241,7 @@ Public Class dbbase
 					Exit For
 				End If
 			Next
+			If ix = data_type.Count Then work.init()
 		End If
 		Return work
 	End Function
@@ -573,7 +574,7 @@ Public Class dbbase
 		work.初期値 = "0x00"
 		mssql_d_type.Add(work)
 		work.init()
-		work.型 = "tinylint"
+		work.型 = "tinyint"
 		work.Framework型 = "System.Byte"
 		work.type_class = 1
 		work.size_spec = 0
@@ -626,7 +627,7 @@ Public Class dbbase
 	End Sub
 	''' <summary>
 	''' The lookup rules are the same as get_data_type: first exact match on 型 wins. An empty list
-	''' returns the init value.
+	''' or a name that no entry has returns the init value.
 	''' </summary>
 	Public Shared Function get_mssql_d_type(型 As String) As DBd_type
 		Dim work As New DBd_type
@@ -640,6 +641,7 @@ Public Class dbbase
 					Exit For
 				End If
 			Next
+			If ix = mssql_d_type.Count Then work.init()
 		End If
 		Return work
 	End Function
@@ -730,6 +732,7 @@ Public Class dbbase
 					Exit For
 				End If
 			Next
+			If ix = msacc_d_type.Count Then work.init()
 		End If
 		Return work
 	End Function
@@ -1080,6 +1083,7 @@ Public Class dbbase
 					Exit For
 				End If
 			Next
+			If ix = mysql_d_type.Count Then work.init()
 		End If
 		Return work
 	End Function
@@ -1100,7 +1104,7 @@ Public Class dbbase
 		work.初期値 = "0x00"
 		oracl_d_type.Add(work)
 		work.init()
-		work.型 = "BINAY_DOUBLE"
+		work.型 = "BINARY_DOUBLE"
 		work.Framework型 = "System.Double"
 		work.type_class = 1
 		work.説明 = "倍精度浮動小数点型"
@@ -1281,6 +1285,7 @@ Public Class dbbase
 					Exit For
 				End If
 			Next
+			If ix = oracl_d_type.Count Then work.init()
 		End If
 		Return work
 	End Function
@@ -1868,6 +1873,7 @@ Public Class dbbase
 					Exit For
 				End If
 			Next
+			If ix = postg_d_type.Count Then work.init()
 		End If
 		Return work
 	End Function
@@ -2229,7 +2235,7 @@ Public Class dbbase
 	''' <param name="indexlist">取得データ</param>
 	Public Shared Sub Set_indexlist(ByRef dbcn As OdbcConnection, tablename As String, ByRef indexlist As List(Of DB_index))
 		' Replaces the contents of indexlist with the index rows of one table, skipping rows in
-		' the "sys" schema.
+		' the "sys" schema and the table-statistics row.
 		Dim schem As DataTable
 		Dim ix As Integer
 		Dim no As Integer
@@ -2247,15 +2253,21 @@ Public Class dbbase
 			work.I_TABLE_CAT = schem.Rows.Item(ix)("TABLE_CAT").ToString
 			work.I_TABLE_SCHEM = schem.Rows.Item(ix)("TABLE_SCHEM").ToString
 			work.I_TABLE_NAME = schem.Rows.Item(ix)("TABLE_NAME").ToString
-			work.I_NON_UNIQUE = schem.Rows.Item(ix)("NON_UNIQUE")
+			' The table-statistics row (Type 0) has NULL in NON_UNIQUE and ORDINAL_POSITION. They
+			' keep the 0 from Init, and the row is skipped below.
+			If IsDBNull(schem.Rows.Item(ix)("NON_UNIQUE")) = False Then
+				work.I_NON_UNIQUE = schem.Rows.Item(ix)("NON_UNIQUE")
+			End If
 			work.I_INDEX_QUALIFIER = schem.Rows.Item(ix)("INDEX_QUALIFIER").ToString
 			work.I_INDEX_NAME = schem.Rows.Item(ix)("INDEX_NAME").ToString
 			work.I_TYPE = schem.Rows.Item(ix)("Type")
-			work.I_ORDINAL_POSITION = schem.Rows.Item(ix)("ORDINAL_POSITION")
+			If IsDBNull(schem.Rows.Item(ix)("ORDINAL_POSITION")) = False Then
+				work.I_ORDINAL_POSITION = schem.Rows.Item(ix)("ORDINAL_POSITION")
+			End If
 			work.I_COLUMN_NAME = schem.Rows.Item(ix)("COLUMN_NAME").ToString
 			work.I_ASC_OR_DESC = schem.Rows.Item(ix)("ASC_OR_DESC").ToString
 			work.I_FILTER_CONDITION = schem.Rows.Item(ix)("FILTER_CONDITION").ToString
-			If work.I_TABLE_SCHEM <> "sys" Then
+			If work.I_TABLE_SCHEM <> "sys" And work.I_TYPE <> 0 Then
 				no += 1
 				' I_NO counts only the rows that are kept, starting at 1.
 				work.I_NO = no
@@ -2309,11 +2321,12 @@ Public Class dbbase
 			work.C_SQL_DATA_TYPE = schem.Rows.Item(ix)("SQL_DATA_TYPE")
 			work.C_ORDINAL_POSITION = schem.Rows.Item(ix)("ORDINAL_POSITION")
 			work.C_IS_NULLABLE = schem.Rows.Item(ix)("IS_NULLABLE").ToString
-			If work.C_TABLE_SCHEM <> "sys" Then
-				' ix is the schema row position, and it is used as the field ordinal of SELECT *.
-				' This relies on the schema returning exactly this table's columns, in the same
-				' order as SELECT *. It runs one extra query per column.
-				work.C_FRAMEWORK_TYPE = get_Framwork_Type(dbcn, tablename, ix)
+			' The table name restriction is a pattern, where _ stands for any character, so rows
+			' of other tables that it matches are skipped too.
+			If work.C_TABLE_SCHEM <> "sys" And work.C_TABLE_NAME = tablename Then
+				' ORDINAL_POSITION counts from 1, so less 1 it is the field ordinal of SELECT *.
+				' It runs one extra query per column.
+				work.C_FRAMEWORK_TYPE = get_Framwork_Type(dbcn, tablename, work.C_ORDINAL_POSITION - 1)
 				no += 1
 				work.C_NO = no
 				columnlist.Add(work)
@@ -2339,8 +2352,11 @@ Public Class dbbase
 		reader = DBoneread(dbcn, sql)
 		If reader Is Nothing = False Then
 			' GetFieldType needs no Read, so this works even when the table has no rows.
-			Framework_type = reader.GetFieldType(COLUMN_index).ToString
-			reader.Close()
+			Try
+				Framework_type = reader.GetFieldType(COLUMN_index).ToString
+			Finally
+				reader.Close()
+			End Try
 		End If
 		Return Framework_type
 	End Function
@@ -2358,6 +2374,7 @@ Public Class dbbase
 		Dim reader As OdbcDataReader
 		Dim frame_type As String
 		Dim field_name As String
+		Dim field_value As String
 		Dim intext As String
 		Dim col As Integer
 		Dim filename, filepath As String
@@ -2372,43 +2389,52 @@ Public Class dbbase
 		' logged by DBread and the function returns False with no file created.
 		reader = DBread(dbcn, sql)
 		If reader IsNot Nothing Then
-			intext = ""
-			If reader.FieldCount > 0 Then
-				' False for append means an existing file at this path is overwritten.
-				Dim sr As New System.IO.StreamWriter(fullpathfilename, False, enc)
+			Try
+				intext = ""
+				If reader.FieldCount > 0 Then
+					' False for append means an existing file at this path is overwritten.
+					Using sr As New System.IO.StreamWriter(fullpathfilename, False, enc)
 
-				For col = 0 To reader.FieldCount - 1
-					If col <> 0 Then
-						intext &= ","
-					End If
-					field_name = reader.GetName(col)
-					frame_type = reader.GetFieldType(col).ToString
-					intext &= field_name
-				Next
-				sr.WriteLine(intext)
+						For col = 0 To reader.FieldCount - 1
+							If col <> 0 Then
+								intext &= ","
+							End If
+							field_name = reader.GetName(col)
+							frame_type = reader.GetFieldType(col).ToString
+							intext &= field_name
+						Next
+						sr.WriteLine(intext)
 
-				While reader.Read
-					intext = ""
-					For col = 0 To reader.FieldCount - 1
-						If col <> 0 Then
-							intext &= ","
-						End If
-						frame_type = reader.GetFieldType(col).ToString
+						While reader.Read
+							intext = ""
+							For col = 0 To reader.FieldCount - 1
+								If col <> 0 Then
+									intext &= ","
+								End If
+								frame_type = reader.GetFieldType(col).ToString
 
-						If frame_type = "" Then
-						ElseIf frame_type = "1" Then
-						End If
+								If frame_type = "" Then
+								ElseIf frame_type = "1" Then
+								End If
 
-						intext &= reader.GetValue(col).ToString
-					Next
-					sr.WriteLine(intext)
-				End While
-				sr.Close()
-				db_outtext = True
-			End If
-			' The reader is closed only after the file is complete, freeing the connection for the
-			' next command.
-			reader.Close()
+								' A value with a comma, a quote or a line break is quoted, its
+								' quotes doubled, so that it stays one field.
+								field_value = reader.GetValue(col).ToString
+								If field_value.IndexOfAny({","c, """"c, ControlChars.Cr, ControlChars.Lf}) >= 0 Then
+									field_value = """" & gplib.gpbase.cnvcsvtext(field_value) & """"
+								End If
+								intext &= field_value
+							Next
+							sr.WriteLine(intext)
+						End While
+					End Using
+					db_outtext = True
+				End If
+			Finally
+				' The reader is closed when the file is complete, or when a row fails, freeing the
+				' connection for the next command.
+				reader.Close()
+			End Try
 		End If
 
 

@@ -54,6 +54,12 @@ Public Class OdbcHelperTests
         Assert.Equal("DATETIME", columns(3).C_TYPE_NAME)
         Assert.Equal({"System.Int32", "System.DateTime", "System.Boolean"}, {columns(0).C_FRAMEWORK_TYPE, columns(3).C_FRAMEWORK_TYPE, columns(4).C_FRAMEWORK_TYPE})
         Assert.Equal(7, columns(6).C_NO)
+        ' The name A_B is a pattern that AXB matches too, whose columns come first. They stay out,
+        ' and the column takes the type of its own field.
+        DBexcute(dbcn, "CREATE TABLE AXB (Y INTEGER, Z INTEGER)")
+        DBexcute(dbcn, "CREATE TABLE A_B (X DATETIME)")
+        Set_columnlist(dbcn, "A_B", columns)
+        Assert.Equal({"X System.DateTime"}, columns.Select(Function(c) c.C_COLUMN_NAME & " " & c.C_FRAMEWORK_TYPE))
 
         ' A table that isn't there counts 0 rows and has no type.
         Assert.Equal(0D, Get_table_line_counts(dbcn, "NOSUCH"))
@@ -93,8 +99,9 @@ Public Class OdbcHelperTests
         Assert.True(DBopen(dbcn, NewSampleDatabase(dir)))
         Dim file As String = Path.Combine(dir, "out.txt")
 
-        Assert.True(db_outtext(dbcn, "SELECT [ID], [NAME], [FLAG] FROM [PRODUCT] ORDER BY [ID]", file))
-        Assert.Equal({"ID,NAME,FLAG", "1,りんご,True", "2,みかん, 温州,False", "3,O'Brien の紅茶,True"}, IO.File.ReadAllLines(file))
+        Assert.True(db_outtext(dbcn, "SELECT [ID], [NAME], [FLAG], [NOTE] FROM [PRODUCT] ORDER BY [ID]", file))
+        ' A value with a comma or a quote is quoted.
+        Assert.Equal({"ID,NAME,FLAG,NOTE", "1,りんご,True,""赤い """"ふじ""""""", "2,""みかん, 温州"",False,", "3,O'Brien の紅茶,True,it's"}, IO.File.ReadAllLines(file))
 
         Assert.False(db_outtext(dbcn, "SELECT * FROM [NOSUCH]", Path.Combine(dir, "none.txt")))
         Assert.False(IO.File.Exists(Path.Combine(dir, "none.txt")))

@@ -13,14 +13,17 @@ Public Class TypeTableTests
         Assert.Equal("Nothing", get_data_type("System.Object").初期値)
         Assert.Equal(3, get_data_type("System.DateTime").type_class)
         Assert.Equal(4, get_data_type("System.String").type_class)
+        Assert.Equal("", get_data_type("System.TimeSpan").型)
     End Sub
 
     <Theory>
     <InlineData("S", "int", "System.Int32", 1)>
     <InlineData("S", "nvarchar", "System.String", 4)>
+    <InlineData("S", "tinyint", "System.Byte", 1)>
     <InlineData("A", "BIT", "System.Boolean", 2)>
     <InlineData("A", "LONGBINARY", "System.Byte[]", 5)>
     <InlineData("O", "VARCHAR2", "System.String", 4)>
+    <InlineData("O", "BINARY_DOUBLE", "System.Double", 1)>
     <InlineData("M", "INT", "System.Int32", 1)>
     <InlineData("P", "bigint", "System.Int64", 1)>
     <InlineData("A", "DATETIME", "System.DateTime", 3)>
@@ -34,9 +37,11 @@ Public Class TypeTableTests
     End Sub
 
     <Fact>
-    Public Sub Get_DBd_type_of_an_unknown_code_is_empty()
+    Public Sub Get_DBd_type_of_an_unknown_code_or_type_is_empty()
         Assert.Equal(0, get_DBd_type("X", "int").type_class)
         Assert.Null(get_DBd_type("X", "int").型)
+        Assert.Equal(0, get_DBd_type("S", "nosuch").type_class)
+        Assert.Equal("", get_DBd_type("A", "int").型)
     End Sub
 
 End Class
