@@ -249,13 +249,8 @@ Module Modデータ構造参照
 
                     str_initialize = str_initialize & vbNewLine
                     str_initialize = str_initialize & Space(12) & column.C_COLUMN_NAME & " = "
-                    If type.type_class = 4 Then
-                        str_initialize = str_initialize & """"
-                    End If
+                    ' 初期値 is already written as source, so a string's is "".
                     str_initialize = str_initialize & type.初期値
-                    If type.type_class = 4 Then
-                        str_initialize = str_initialize & """"
-                    End If
 
                 End If
 
@@ -298,13 +293,8 @@ Module Modデータ構造参照
 
                     str_initialize = str_initialize & vbNewLine
                     str_initialize = str_initialize & Space(12) & index.I_COLUMN_NAME & " = "
-                    If type_d.type_class = 4 Then
-                        str_initialize = str_initialize & """"
-                    End If
+                    ' 初期値 is already written as source, so a string's is "".
                     str_initialize = str_initialize & type_d.初期値
-                    If type_d.type_class = 4 Then
-                        str_initialize = str_initialize & """"
-                    End If
                     cnt_pk = cnt_pk + 1
 
                 End If
@@ -345,7 +335,7 @@ Module Modデータ構造参照
         ret = ret & vbNewLine
         ret = ret & Space(8) & "Dim ret as Boolean"
         ret = ret & vbNewLine
-        ret = ret & Space(8) & "Dim dbcn As OdbcConnection"
+        ret = ret & Space(8) & "Dim dbcn As New OdbcConnection"
         ret = ret & vbNewLine
         ret = ret & Space(8) & "Dim connectstring As String"
         ret = ret & vbNewLine
@@ -395,7 +385,7 @@ Module Modデータ構造参照
         ret = ret & vbNewLine
         ret = ret & Space(8) & "Dim ret as Boolean"
         ret = ret & vbNewLine
-        ret = ret & Space(8) & "Dim dbcn As OdbcConnection"
+        ret = ret & Space(8) & "Dim dbcn As New OdbcConnection"
         ret = ret & vbNewLine
         ret = ret & Space(8) & "Dim connectstring As String"
         ret = ret & vbNewLine
@@ -415,7 +405,7 @@ Module Modデータ構造参照
         ret = ret & vbNewLine
         ret = ret & Space(8) & "If DBbase.DBopen(dbcn, connectstring) = true Then"
         ret = ret & vbNewLine
-        ret = ret & Space(12) & "sql = " & Chr(34) & "SELECT TOP * FROM " & m_tablename & " " & Chr(34) & " & where_sql"
+        ret = ret & Space(12) & "sql = " & Chr(34) & "SELECT * FROM " & m_tablename & " " & Chr(34) & " & where_sql"
         ret = ret & vbNewLine
         ret = ret & Space(12) & "reader = DBbase.DBread(dbcn, sql)"
         ret = ret & vbNewLine
@@ -473,20 +463,20 @@ Module Modデータ構造参照
             For cnt = 0 To m_column.Count - 1
                 col = m_column(cnt)
                 type = get_data_type(col.C_FRAMEWORK_TYPE)
-                ret = ret & Space(8) & col.C_COLUMN_NAME
+                ret = ret & Space(8) & "oneline." & col.C_COLUMN_NAME
                 ret = ret & " = "
                 If type.type_class = 1 Then
-                    ret = ret & "Cdec(reader(" & col.C_COLUMN_NAME & "))"
+                    ret = ret & "Cdec(reader(" & Chr(34) & col.C_COLUMN_NAME & Chr(34) & "))"
                 ElseIf type.type_class = 2 Then
-                    ret = ret & "Cbool(reader(" & col.C_COLUMN_NAME & "))"
+                    ret = ret & "Cbool(reader(" & Chr(34) & col.C_COLUMN_NAME & Chr(34) & "))"
                 ElseIf type.type_class = 3 Then
-                    ret = ret & "Cdate(reader(" & col.C_COLUMN_NAME & "))"
+                    ret = ret & "Cdate(reader(" & Chr(34) & col.C_COLUMN_NAME & Chr(34) & "))"
                 ElseIf type.type_class = 4 Then
-                    ret = ret & "Cstr(reader(" & col.C_COLUMN_NAME & "))"
+                    ret = ret & "Cstr(reader(" & Chr(34) & col.C_COLUMN_NAME & Chr(34) & "))"
                 ElseIf type.type_class = 5 Then
-                    ret = ret & "reader(" & col.C_COLUMN_NAME & ")"
+                    ret = ret & "reader(" & Chr(34) & col.C_COLUMN_NAME & Chr(34) & ")"
                 Else
-                    ret = ret & "reader(" & col.C_COLUMN_NAME & ")"
+                    ret = ret & "reader(" & Chr(34) & col.C_COLUMN_NAME & Chr(34) & ")"
                 End If
 
                 ret = ret & vbNewLine
@@ -527,17 +517,17 @@ Module Modデータ構造参照
                     ret = ret & Space(8) & "primary_key." & index.I_COLUMN_NAME
                     ret = ret & " = "
                     If type_d.type_class = 1 Then
-                        ret = ret & "Cdec(reader(" & col.C_COLUMN_NAME & "))"
+                        ret = ret & "Cdec(reader(" & Chr(34) & col.C_COLUMN_NAME & Chr(34) & "))"
                     ElseIf type_d.type_class = 2 Then
-                        ret = ret & "Cbool(reader(" & col.C_COLUMN_NAME & "))"
+                        ret = ret & "Cbool(reader(" & Chr(34) & col.C_COLUMN_NAME & Chr(34) & "))"
                     ElseIf type_d.type_class = 3 Then
-                        ret = ret & "Cdate(reader(" & col.C_COLUMN_NAME & "))"
+                        ret = ret & "Cdate(reader(" & Chr(34) & col.C_COLUMN_NAME & Chr(34) & "))"
                     ElseIf type_d.type_class = 4 Then
-                        ret = ret & "Cstr(reader(" & col.C_COLUMN_NAME & "))"
+                        ret = ret & "Cstr(reader(" & Chr(34) & col.C_COLUMN_NAME & Chr(34) & "))"
                     ElseIf type_d.type_class = 5 Then
-                        ret = ret & "reader(" & col.C_COLUMN_NAME & ")"
+                        ret = ret & "reader(" & Chr(34) & col.C_COLUMN_NAME & Chr(34) & ")"
                     Else
-                        ret = ret & "reader(" & col.C_COLUMN_NAME & ")"
+                        ret = ret & "reader(" & Chr(34) & col.C_COLUMN_NAME & Chr(34) & ")"
                     End If
 
                     cnt_pk = cnt_pk + 1
@@ -562,7 +552,7 @@ Module Modデータ構造参照
         ret = ret & vbNewLine
         ret = ret & Space(8) & "Dim ret as Boolean"
         ret = ret & vbNewLine
-        ret = ret & Space(8) & "Dim dbcn As OdbcConnection"
+        ret = ret & Space(8) & "Dim dbcn As New OdbcConnection"
         ret = ret & vbNewLine
         ret = ret & Space(8) & "Dim connectstring As String"
         ret = ret & vbNewLine
@@ -615,7 +605,7 @@ Module Modデータ構造参照
                 ret = ret & col.C_COLUMN_NAME & "]" & Chr(34)
                 ret = ret & vbNewLine
             Next
-            ret = ret & Space(12) & "sql &= " & Chr(34) & ") VALUE " & Chr(34)
+            ret = ret & Space(12) & "sql &= " & Chr(34) & ") VALUES " & Chr(34)
             ret = ret & vbNewLine
 
             For cnt = 0 To m_column.Count - 1
@@ -657,7 +647,7 @@ Module Modデータ構造参照
         ret = ret & vbNewLine
         ret = ret & Space(8) & "Dim ret as Boolean"
         ret = ret & vbNewLine
-        ret = ret & Space(8) & "Dim dbcn As OdbcConnection"
+        ret = ret & Space(8) & "Dim dbcn As New OdbcConnection"
         ret = ret & vbNewLine
         ret = ret & Space(8) & "Dim connectstring As String"
         ret = ret & vbNewLine
@@ -777,7 +767,7 @@ Module Modデータ構造参照
         ret = ret & vbNewLine
         ret = ret & Space(8) & "Dim ret as Boolean"
         ret = ret & vbNewLine
-        ret = ret & Space(8) & "Dim dbcn As OdbcConnection"
+        ret = ret & Space(8) & "Dim dbcn As New OdbcConnection"
         ret = ret & vbNewLine
         ret = ret & Space(8) & "Dim connectstring As String"
         ret = ret & vbNewLine
@@ -935,6 +925,8 @@ Module Modデータ構造参照
                         chk_pk_end = True
                     End If
                     str_o = str_o & vbNewLine
+                    ' The statement built so far runs before sql takes the CREATE INDEX.
+                    str_o = str_o & "call DBbase.DBexcute(dbcn, sql)" & vbNewLine
                     str_o = str_o & "sql = " & Chr(34)
                     str_o = str_o & "CREATE INDEX [" & "IDX_" & index.I_COLUMN_NAME & "] On " & m_tablename & " ([" & index.I_COLUMN_NAME & "])"
                     str_o = str_o & Chr(34)

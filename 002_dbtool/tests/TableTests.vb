@@ -18,7 +18,13 @@ Public Class TableTests
         Assert.Equal({"System.Int32", "System.String", "System.String", "System.DateTime", "System.Boolean", "System.String", "System.String"}, Texts(form.column_list, 8))
         Assert.StartsWith("Public Class C_PRODUCT", form.structure_str.Text)
         Assert.Contains("Public Structure PRODUCT_PK", form.structure_str.Text)
+        Assert.Contains("NAME = """"" & vbNewLine, form.structure_str.Text)
         Assert.Contains("Public Shared function dbdelete_oneline", form.structure_str.Text)
+        Assert.Contains("Dim dbcn As New OdbcConnection", form.structure_str.Text)
+        Assert.Contains("sql = ""SELECT * FROM PRODUCT "" & where_sql", form.structure_str.Text)
+        Assert.Contains("oneline.NAME = Cstr(reader(""NAME""))", form.structure_str.Text)
+        Assert.Contains("primary_key.ID = Cdec(reader(""ID""))", form.structure_str.Text)
+        Assert.Contains("sql &= "") VALUES """, form.structure_str.Text)
         Assert.StartsWith("sql = ""CREATE TABLE [PRODUCT] (""", form.SQLCREATE.Text)
         Assert.Contains("CONSTRAINT [PRODUCT_PK] PRIMARY KEY ([ID]))""", form.SQLCREATE.Text)
         Assert.StartsWith("sql = ""INSERT INTO [PRODUCT] (""", form.SQLINSERT.Text)
@@ -52,6 +58,7 @@ Public Class TableTests
             "sql = ""CREATE TABLE [IDXONLY] (""" & vbNewLine &
             "sql = sql & ""[A] INTEGER""" & vbNewLine &
             "sql = sql & "",[V] INTEGER)""" & vbNewLine &
+            "call DBbase.DBexcute(dbcn, sql)" & vbNewLine &
             "sql = ""CREATE INDEX [IDX_V] On IDXONLY ([V])""", form.SQLCREATE.Text)
     End Sub
 
