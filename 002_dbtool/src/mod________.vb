@@ -1356,6 +1356,8 @@ Module Modデータ構造参照
         Dim cnt2 As Integer
 
         file_encode = get_textfile_encoding(m_data.Filepath)
+        ' Bytes that tell no encoding are read in the one that CSV output writes.
+        If file_encode Is Nothing Then file_encode = System.Text.Encoding.Default
         parser = New Microsoft.VisualBasic.FileIO.TextFieldParser(m_data.Filepath, file_encode)
 
         cnt = 0
@@ -1384,6 +1386,7 @@ Module Modデータ構造参照
                     For cnt2 = 0 To field.Length - 1
                         If field(cnt2) = "" OrElse get_column(field(cnt2)).C_COLUMN_NAME <> field(cnt2) Then
                             MsgBox("テキストデータにテーブルに無い項目があるため処理できません")
+                            parser.Close()
                             Exit Sub
                         End If
                     Next
@@ -1411,6 +1414,7 @@ Module Modデータ構造参照
                     Next
                     If chk = False Then
                         MsgBox("テキストデータにプライマリキーが無いため処理できません")
+                        parser.Close()
                         Exit Sub
                     End If
 
@@ -1419,6 +1423,7 @@ Module Modデータ構造参照
                 If linecnt > 1 Then
                     If DBopen(m_dbcn, m_DB.connectstr, False, "") = False Then
                         MsgBox("データベースに接続出来ないため処理できません")
+                        parser.Close()
                         Exit Sub
                     Else
                         For cnt2 = 0 To field.Length - 1
@@ -1502,6 +1507,8 @@ Module Modデータ構造参照
 
                                     If type_d.type_class = 3 Or type_d.type_class = 4 Then
                                         sql = sql & "'"
+                                    ElseIf type_d.type_class = 5 Then
+                                        sql = sql & "0x"
                                     End If
                                     sql = sql & data_value(cnt2).Replace("'", "''")
                                     If type_d.type_class = 3 Or type_d.type_class = 4 Then
@@ -1530,6 +1537,9 @@ Module Modデータ構造参照
 
                                     For cnt3 = 0 To field.Length - 1
                                         If data_column(cnt3) = index_column(cnt2) Then
+                                            If type_d.type_class = 5 Then
+                                                sql = sql & "0x"
+                                            End If
                                             sql = sql & data_value(cnt3).Replace("'", "''")
                                             Exit For
                                         End If
@@ -1597,6 +1607,7 @@ Module Modデータ構造参照
             End While
 
         End If
+        parser.Close()
     End Sub
     Private Function chk_csv_value(ByVal type_class As Integer, ByVal value As String) As Boolean
         Dim num As Decimal

@@ -105,6 +105,9 @@ Public Class DataTests
         Assert.Equal({"1", "2", "3", "9"}, Texts(form.data_list, 1))
         Assert.Equal({"りんご, 改", "みかん, 温州", "O'Brien の紅茶", "ぶどう"}, Texts(form.data_list, 2))
         Assert.Equal({"150", "80", "300.5", "500"}, Texts(form.data_list, 3))
+        ' Bytes that fit Shift_JIS as well as UTF-8 are read as CSV output writes them.
+        Import(dir, {"ID,NAME", "2,りんご改"})
+        Assert.Equal("りんご改", Texts(form.data_list, 2)(1))
     End Sub
 
     <Fact>
@@ -116,6 +119,8 @@ Public Class DataTests
         Assert.Equal("テキストデータにテーブルに無い項目があるため処理できません", LastMessage)
         Import(dir, {"NAME,PRICE", "x,1"}, Press(DialogResult.OK))
         Assert.Equal("テキストデータにプライマリキーが無いため処理できません", LastMessage)
+        ' The file is closed again.
+        IO.File.Open(Path.Combine(dir, "in.csv"), FileMode.Open, FileAccess.ReadWrite, FileShare.None).Close()
         Assert.Equal({"りんご", "みかん, 温州", "O'Brien の紅茶"}, Texts(form.data_list, 2))
     End Sub
 
