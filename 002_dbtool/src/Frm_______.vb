@@ -528,16 +528,14 @@ Public Class Frmデータ構造参照
         '*********************************************
         'ドラッグ＆ドロップイベント
         '*********************************************
-        If database.Text = "A" Then
-            If e.Data.GetDataPresent(DataFormats.FileDrop) Then
-                'ドラッグ されているデータがファイル(FileDrop形式)
-                '     か調べる
-                'Copyとする
-                e.Effect = DragDropEffects.Copy
-            Else
-                'ファイル以外は受け付けない
-                e.Effect = DragDropEffects.None
-            End If
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then
+            'ドラッグ されているデータがファイル(FileDrop形式)
+            '     か調べる
+            'Copyとする
+            e.Effect = DragDropEffects.Copy
+        Else
+            'ファイル以外は受け付けない
+            e.Effect = DragDropEffects.None
         End If
     End Sub
     Private Sub FilePath_DragDrop(sender As Object, e As DragEventArgs) Handles FilePath.DragDrop
