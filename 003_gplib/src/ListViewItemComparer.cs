@@ -87,23 +87,24 @@ namespace gplib
             ListViewItem itemB = (ListViewItem)y;
 
             /* カラム毎に比較モードが指定されている場合は、指定モードで比較する */
+            ComparerMode mode = _mode;
             if (_columnModes != null && _columnModes.Length > _column)
-                _mode = _columnModes[_column];
+                mode = _columnModes[_column];
 
-            // The per-column mode is written into _mode, so a column past the end of ColumnModes
-            // uses the mode last applied. Integer and DateTime parse the subitem text and throw if
-            // it does not parse, and every item needs a subitem at _column.
-            if (_mode == ComparerMode.String)
+            // A column past the end of ColumnModes uses Mode. Integer and DateTime parse the
+            // subitem text and throw if it does not parse, and every item needs a subitem at
+            // _column.
+            if (mode == ComparerMode.String)
             {
                 result = string.Compare(itemA.SubItems[_column].Text,
                     itemB.SubItems[_column].Text);
             }
-            else if (_mode == ComparerMode.Integer)
+            else if (mode == ComparerMode.Integer)
             {
                 result = int.Parse(itemA.SubItems[_column].Text).
                     CompareTo(int.Parse(itemB.SubItems[_column].Text));
             }
-            else if (_mode == ComparerMode.DateTime)
+            else if (mode == ComparerMode.DateTime)
             {
                 result = DateTime.Compare(
                     DateTime.Parse(itemA.SubItems[_column].Text),

@@ -139,15 +139,16 @@ namespace gplib
             {
                 b1 = bytes[i];
                 // Any byte 0x00–0x06, 0x7F or 0xFF marks the data as not plain 8-bit text. The
-                // first 0x00 followed by a byte up to 0x7F returns UTF-16LE, so "AB" as 41 00 42
-                // 00 matches at index 1. If no such pair exists, null is returned below and no
-                // Japanese test runs.
+                // first 0x00 followed by a byte up to 0x7F returns UTF-16: little-endian when it
+                // stands at an odd index, so "AB" as 41 00 42 00 matches at index 1, and
+                // big-endian at an even one, as 00 41 00 42 at index 0. If no such pair exists,
+                // null is returned below and no Japanese test runs.
                 if ((b1 <= 0x06 || b1 == 0x7F || b1 == 0xFF) && b1 != (byte)0x1B)
                 {
                     unicode = true;
                     if (b1 == 0x00 && i < len - 1 && bytes[i + 1] <= 0x7F)
                     {
-                        return Encoding.Unicode;
+                        return i % 2 == 0 ? Encoding.BigEndianUnicode : Encoding.Unicode;
                     }
                 }
             }

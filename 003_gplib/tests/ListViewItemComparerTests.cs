@@ -26,6 +26,11 @@ public class ListViewItemComparerTests
         Assert.True(comparer.Compare(Item("10", "10"), Item("9", "9")) > 0);
         comparer.Column = 1;
         Assert.True(comparer.Compare(Item("10", "10"), Item("9", "9")) < 0);
+        // A column past the modes uses Mode, whatever column was sorted before.
+        comparer.Column = 0;
+        comparer.Compare(Item("10", "10"), Item("9", "9"));
+        comparer.Column = 2;
+        Assert.True(comparer.Compare(Item("1", "1", "b"), Item("2", "2", "a")) > 0);
     }
 
     [Fact]
