@@ -22,7 +22,7 @@ Public Class dbbase
 		Public Sub init()
 			型 = ""
 			Framework型 = ""
-			type_class = 0
+			type_class = w_class.none
 			説明 = ""
 			サイズ = ""
 			範囲 = ""
@@ -59,7 +59,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "Boolean"
 		work.Framework型 = "System.Boolean"
-		work.type_class = 2
+		work.type_class = w_class.bool
 		work.説明 = "論理型"
 		work.サイズ = "環境依存"
 		work.範囲 = "False or True"
@@ -68,7 +68,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "Byte"
 		work.Framework型 = "System.Byte"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.説明 = "符号なし整数"
 		work.サイズ = "8bit"
 		work.範囲 = "0～255"
@@ -77,7 +77,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "Object"
 		work.Framework型 = "System.Byte[]"
-		work.type_class = 5
+		work.type_class = w_class.bin
 		work.説明 = "Byte配列"
 		work.サイズ = "8bit"
 		work.範囲 = ""
@@ -95,7 +95,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "Date"
 		work.Framework型 = "System.DateTime"
-		work.type_class = 3
+		work.type_class = w_class.dt
 		work.説明 = "日付型"
 		work.サイズ = "64bit"
 		work.範囲 = "西暦1年1月1日午前00：00：00～西暦9999年12月31日午後11：59：59.9999999"
@@ -104,7 +104,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "Decimal"
 		work.Framework型 = "System.Decimal"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.説明 = "10進数型"
 		work.サイズ = "128bit"
 		work.範囲 = "-79,228,162,514,264,337,593,543,950,335～79,228,162,514,264,337,593,543,950,335"
@@ -113,7 +113,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "Double"
 		work.Framework型 = "System.Double"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.説明 = "倍精度浮動小数点型"
 		work.サイズ = "64bit"
 		work.範囲 = "負-1.79769313486231570E+308～-4.94065645841246544E-324 正4.94065645841246544E-324 から 1.79769313486231570E+308"
@@ -122,7 +122,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "Guid"
 		work.Framework型 = "System.Guid"
-		work.type_class = 5
+		work.type_class = w_class.bin
 		work.説明 = "整数値"
 		work.サイズ = "128bit"
 		work.範囲 = "0 から 2の128乗のランダムな数値"
@@ -131,7 +131,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "Integer"
 		work.Framework型 = "System.Int32"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.説明 = "符号あり整数"
 		work.サイズ = "32bit"
 		work.範囲 = "-2,147,483,648 ～ 2,147,483,647"
@@ -140,7 +140,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "Long"
 		work.Framework型 = "System.Int64"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.説明 = "符号あり整数"
 		work.サイズ = "64bit"
 		work.範囲 = "-9,223,372,036,854,775,808 ～9,223,372,036,854,775,807"
@@ -149,7 +149,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "Object"
 		work.Framework型 = "System.Object"
-		work.type_class = 5
+		work.type_class = w_class.bin
 		work.説明 = "全ての型の基底"
 		work.サイズ = ""
 		work.範囲 = ""
@@ -158,7 +158,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "SByte"
 		work.Framework型 = "System.SByte"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.説明 = "符号あり整数"
 		work.サイズ = "8bit"
 		work.範囲 = "-128 ～ 127"
@@ -167,7 +167,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "Short"
 		work.Framework型 = "System.Int16"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.説明 = "符号あり整数"
 		work.サイズ = "16bit"
 		work.範囲 = "-32,768～32,767"
@@ -176,7 +176,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "Single"
 		work.Framework型 = "System.Single"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.説明 = "単精度浮動小数点型"
 		work.サイズ = "32bit"
 		work.範囲 = "負-3.4028235E+38～-1.401298E-45 正1.401298E-45～3.4028235E+38"
@@ -185,7 +185,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "String"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.説明 = "文字列型"
 		work.サイズ = "環境依存"
 		work.範囲 = ""
@@ -196,7 +196,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "UInteger"
 		work.Framework型 = "System.UInt32"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.説明 = "符号なし整数"
 		work.サイズ = "32bit"
 		work.範囲 = "0 ～ 4,294,967,295"
@@ -205,7 +205,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "ULong"
 		work.Framework型 = "System.UInt64"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.説明 = "符号なし整数"
 		work.サイズ = "64bit"
 		work.範囲 = "0 ～ 18,446,744,073,709,551,615"
@@ -214,7 +214,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "UShort"
 		work.Framework型 = "System.UInt16"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.説明 = "符号なし整数"
 		work.サイズ = "16bit"
 		work.範囲 = "0 ～ 65,535"
@@ -261,7 +261,7 @@ Public Class dbbase
 		Public Sub init()
 			型 = ""
 			Framework型 = ""
-			type_class = 0
+			type_class = w_class.none
 			size_spec = 0
 			説明 = ""
 			サイズ = ""
@@ -294,7 +294,7 @@ Public Class dbbase
 		mssql_d_type.Clear()
 		work.型 = "bigint"
 		work.Framework型 = "System.Int64"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "符号あり整数"
 		work.サイズ = "64bit固定"
@@ -304,7 +304,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "binary"
 		work.Framework型 = "System.Byte[]"
-		work.type_class = 5
+		work.type_class = w_class.bin
 		work.size_spec = 1
 
 		work.説明 = "Binary"
@@ -315,7 +315,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "bit"
 		work.Framework型 = "System.Boolean"
-		work.type_class = 2
+		work.type_class = w_class.bool
 		work.size_spec = 0
 		work.説明 = "論理型"
 		work.サイズ = "環境依存　桁数指定なし"
@@ -325,7 +325,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "char"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 1
 		work.説明 = "文字列"
 		work.サイズ = "Byte数指定"
@@ -336,7 +336,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "date"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 0
 		work.説明 = "YYYY-MM-DD"
 		work.サイズ = "10byte"
@@ -346,7 +346,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "datetime"
 		work.Framework型 = "System.DateTime"
-		work.type_class = 3
+		work.type_class = w_class.dt
 		work.size_spec = 0
 		work.説明 = "YYYY-MM-DD hh:mm:ss"
 		work.サイズ = "8Byte固定"
@@ -356,7 +356,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "datetime2"
 		work.Framework型 = "System.String"
-		work.type_class = 3
+		work.type_class = w_class.dt
 		work.size_spec = 0
 		work.説明 = "YYYY-MM-DD hh:mm:ss[fractional seconds precision]"
 		work.サイズ = "8Byte固定"
@@ -366,7 +366,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "datetimeoffset"
 		work.Framework型 = "System.String"
-		work.type_class = 3
+		work.type_class = w_class.dt
 		work.size_spec = 0
 		work.説明 = "YYYY-MM-DD hh:mm:ss[fractional seconds precision][{+|-}hh:mm]"
 		work.サイズ = "10Byte固定"
@@ -376,7 +376,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "decimal"
 		work.Framework型 = "System.Decimal"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 1
 		work.説明 = "10進数型"
 		work.サイズ = "既定18桁　桁数指定あり"
@@ -386,7 +386,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "float"
 		work.Framework型 = "System.Double"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "倍精度浮動小数点型"
 		work.サイズ = "8byte固定　桁数指定なし"
@@ -396,7 +396,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "geography"
 		work.Framework型 = "System.Byte[]"
-		work.type_class = 5
+		work.type_class = w_class.bin
 		work.size_spec = 0
 		work.説明 = "空間データ型"
 		work.サイズ = "MAX 2TBYTE  桁数指定なし"
@@ -406,7 +406,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "geometry"
 		work.Framework型 = "System.Byte[]"
-		work.type_class = 5
+		work.type_class = w_class.bin
 		work.size_spec = 0
 		work.説明 = "空間データ型"
 		work.サイズ = "MAX 2TBYTE  桁数指定なし"
@@ -416,7 +416,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "hierarchyid"
 		work.Framework型 = "System.Byte[]"
-		work.type_class = 5
+		work.type_class = w_class.bin
 		work.size_spec = 0
 		work.説明 = "ツリー階層内の位置"
 		work.サイズ = "892byte固定　桁数指定なし"
@@ -426,7 +426,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "image"
 		work.Framework型 = "System.Byte[]"
-		work.type_class = 5
+		work.type_class = w_class.bin
 		work.size_spec = 0
 		work.説明 = "MAX 2TBYTE"
 		work.サイズ = "桁数指定なし"
@@ -436,7 +436,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "int"
 		work.Framework型 = "System.Int32"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "符号あり整数"
 		work.サイズ = "4byte固定　桁数指定なし"
@@ -446,7 +446,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "money"
 		work.Framework型 = "System.Decimal"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "10進数型"
 		work.サイズ = "8byte固定　少数以下２桁固定"
@@ -456,7 +456,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "nchar"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 1
 		work.説明 = "Unicode文字列型"
 		work.サイズ = "文字数指定あり"
@@ -466,7 +466,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "ntext"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 0
 		work.説明 = "Unicode文字列型"
 		work.サイズ = "MAX 2TBYTE　文字数指定なし"
@@ -476,7 +476,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "numeric"
 		work.Framework型 = "System.Decimal"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 1
 		work.説明 = "10進数型 有効桁数指定と少数以下保持桁数指定"
 		work.サイズ = "最大17byte"
@@ -486,7 +486,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "nvarchar"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 1
 		work.説明 = "Unicode文字列型"
 		work.サイズ = "文字数指定あり"
@@ -496,7 +496,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "real"
 		work.Framework型 = "System.Single"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "単精度浮動小数点型"
 		work.サイズ = "4byte固定　桁数指定なし"
@@ -506,7 +506,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "smalldatetime"
 		work.Framework型 = "System.DateTime"
-		work.type_class = 3
+		work.type_class = w_class.dt
 		work.size_spec = 1
 		work.説明 = "YYYY-MM-DD hh:mm:ss"
 		work.サイズ = "4Byte固定"
@@ -516,7 +516,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "smallint"
 		work.Framework型 = "System.Int16"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "符号あり整数"
 		work.サイズ = "2Byte固定　桁数指定なし"
@@ -526,7 +526,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "smallmoney"
 		work.Framework型 = "System.Decimal"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "10進数型"
 		work.サイズ = "4byte固定　少数以下２桁固定"
@@ -536,7 +536,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "sql_variant"
 		work.Framework型 = "System.Object"
-		work.type_class = 5
+		work.type_class = w_class.bin
 		work.size_spec = 0
 		work.説明 = "文字列型"
 		work.サイズ = "8000Byte　桁数指定なし"
@@ -546,7 +546,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "text"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 0
 		work.説明 = "文字列型"
 		work.サイズ = "MAX 2TBYTE　桁数指定なし"
@@ -556,7 +556,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "time"
 		work.Framework型 = "System.String"
-		work.type_class = 3
+		work.type_class = w_class.dt
 		work.size_spec = 0
 		work.説明 = "hh:mm:ss[fractional seconds precision]"
 		work.サイズ = "8Byte固定"
@@ -566,7 +566,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "timestamp"
 		work.Framework型 = "System.Byte[]"
-		work.type_class = 5
+		work.type_class = w_class.bin
 		work.size_spec = 1
 		work.説明 = ""
 		work.サイズ = "8byte固定　桁数指定なし"
@@ -576,7 +576,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "tinyint"
 		work.Framework型 = "System.Byte"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "符号なし整数"
 		work.サイズ = "1Byte固定　桁数指定なし"
@@ -586,7 +586,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "uniqueidentifier"
 		work.Framework型 = "System.Guid"
-		work.type_class = 5
+		work.type_class = w_class.bin
 		work.size_spec = 0
 		work.説明 = ""
 		work.サイズ = "16byte"
@@ -596,7 +596,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "varbinary"
 		work.Framework型 = "System.Byte[]"
-		work.type_class = 5
+		work.type_class = w_class.bin
 		work.size_spec = 1
 		work.説明 = ""
 		work.サイズ = "桁数指定あり"
@@ -606,7 +606,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "varchar"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 1
 		work.説明 = "文字列"
 		work.サイズ = "Byte数指定"
@@ -616,7 +616,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "xml"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 0
 		work.説明 = "文字列型"
 		work.サイズ = "MAX 2TBYTE　桁数指定なし"
@@ -652,7 +652,7 @@ Public Class dbbase
 
 		work.型 = "BIT"
 		work.Framework型 = "System.Boolean"
-		work.type_class = 2
+		work.type_class = w_class.bool
 		work.size_spec = 0
 		work.説明 = "論理型"
 		work.サイズ = "環境依存"
@@ -662,7 +662,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "CURRENCY"
 		work.Framework型 = "System.Decimal"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "10進数型"
 		work.サイズ = "21byte"
@@ -672,7 +672,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "DATETIME"
 		work.Framework型 = "System.DateTime"
-		work.type_class = 3
+		work.type_class = w_class.dt
 		work.size_spec = 0
 		work.説明 = "日付型"
 		work.サイズ = "16byte"
@@ -682,7 +682,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "INTEGER"
 		work.Framework型 = "System.Int32"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "符号あり整数"
 		work.サイズ = "32bit"
@@ -692,7 +692,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "LONGBINARY"
 		work.Framework型 = "System.Byte[]"
-		work.type_class = 5
+		work.type_class = w_class.bin
 		work.size_spec = 1
 		work.説明 = "符号なし整数配列"
 		work.サイズ = "0～1073741823byte"
@@ -702,7 +702,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "LONGCHAR"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 0
 		work.説明 = "文字列型"
 		work.サイズ = "2147483646byte"
@@ -712,7 +712,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "VARCHAR"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 1
 		work.説明 = "文字列型（最大文字数255）"
 		work.サイズ = "桁数指定あり"
@@ -743,7 +743,7 @@ Public Class dbbase
 
 		work.型 = "BIGINT"
 		work.Framework型 = "System.Int64"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "8バイト符号付き整数"
 		work.サイズ = "64bit固定"
@@ -753,7 +753,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "BIGINT UNSIGNED"
 		work.Framework型 = "System.Decimal"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "8バイト符号なし整数"
 		work.サイズ = "64bit固定"
@@ -763,7 +763,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "BINARY"
 		work.Framework型 = "System.Byte[]"
-		work.type_class = 5
+		work.type_class = w_class.bin
 		work.size_spec = 1
 		work.説明 = "固定長バイナリ"
 		work.サイズ = "Byte数指定"
@@ -773,7 +773,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "BIT"
 		work.Framework型 = "System.Boolean"
-		work.type_class = 2
+		work.type_class = w_class.bool
 		work.size_spec = 0
 		work.説明 = "論理型"
 		work.サイズ = "1bit"
@@ -783,7 +783,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "BLOB"
 		work.Framework型 = "System.Byte[]"
-		work.type_class = 5
+		work.type_class = w_class.bin
 		work.size_spec = 0
 		work.説明 = "バイナリ"
 		work.サイズ = "最大65,535Byte　桁数指定なし"
@@ -793,7 +793,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "CHAR"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 1
 		work.説明 = "固定長文字列"
 		work.サイズ = "文字数指定"
@@ -803,7 +803,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "DATE"
 		work.Framework型 = "System.DateTime"
-		work.type_class = 3
+		work.type_class = w_class.dt
 		work.size_spec = 0
 		work.説明 = "YYYY-MM-DD"
 		work.サイズ = "3Byte固定"
@@ -813,7 +813,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "DATETIME"
 		work.Framework型 = "System.DateTime"
-		work.type_class = 3
+		work.type_class = w_class.dt
 		work.size_spec = 0
 		work.説明 = "YYYY-MM-DD hh:mm:ss"
 		work.サイズ = "8Byte固定"
@@ -823,7 +823,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "DECIMAL"
 		work.Framework型 = "System.Decimal"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 1
 		work.説明 = "10進数型"
 		work.サイズ = "既定10桁　桁数指定あり"
@@ -833,7 +833,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "DOUBLE"
 		work.Framework型 = "System.Double"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "倍精度浮動小数点型"
 		work.サイズ = "8byte固定　桁数指定なし"
@@ -843,7 +843,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "ENUM"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 0
 		work.説明 = "列挙型"
 		work.サイズ = "値の一覧から1つ"
@@ -853,7 +853,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "FLOAT"
 		work.Framework型 = "System.Single"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "単精度浮動小数点型"
 		work.サイズ = "4byte固定　桁数指定なし"
@@ -863,7 +863,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "INT"
 		work.Framework型 = "System.Int32"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "4バイト符号付き整数"
 		work.サイズ = "32bit固定"
@@ -873,7 +873,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "INT UNSIGNED"
 		work.Framework型 = "System.Int64"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "4バイト符号なし整数"
 		work.サイズ = "32bit固定"
@@ -883,7 +883,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "LONGBLOB"
 		work.Framework型 = "System.Byte[]"
-		work.type_class = 5
+		work.type_class = w_class.bin
 		work.size_spec = 0
 		work.説明 = "バイナリ"
 		work.サイズ = "最大4GByte　桁数指定なし"
@@ -893,7 +893,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "LONGTEXT"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 0
 		work.説明 = "文字列型"
 		work.サイズ = "最大4GByte　桁数指定なし"
@@ -903,7 +903,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "MEDIUMBLOB"
 		work.Framework型 = "System.Byte[]"
-		work.type_class = 5
+		work.type_class = w_class.bin
 		work.size_spec = 0
 		work.説明 = "バイナリ"
 		work.サイズ = "最大16MByte　桁数指定なし"
@@ -913,7 +913,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "MEDIUMINT"
 		work.Framework型 = "System.Int32"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "3バイト符号付き整数"
 		work.サイズ = "24bit固定"
@@ -923,7 +923,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "MEDIUMINT UNSIGNED"
 		work.Framework型 = "System.Int64"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "3バイト符号なし整数"
 		work.サイズ = "24bit固定"
@@ -933,7 +933,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "MEDIUMTEXT"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 0
 		work.説明 = "文字列型"
 		work.サイズ = "最大16MByte　桁数指定なし"
@@ -943,7 +943,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "SET"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 0
 		work.説明 = "集合型"
 		work.サイズ = "値の一覧から0個以上"
@@ -953,7 +953,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "SMALLINT"
 		work.Framework型 = "System.Int16"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "2バイト符号付き整数"
 		work.サイズ = "16bit固定"
@@ -963,7 +963,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "SMALLINT UNSIGNED"
 		work.Framework型 = "System.Int32"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "2バイト符号なし整数"
 		work.サイズ = "16bit固定"
@@ -973,7 +973,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "TEXT"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 0
 		work.説明 = "文字列型"
 		work.サイズ = "最大65,535Byte　桁数指定なし"
@@ -983,7 +983,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "TIME"
 		work.Framework型 = "System.TimeSpan"
-		work.type_class = 3
+		work.type_class = w_class.dt
 		work.size_spec = 0
 		work.説明 = "hh:mm:ss"
 		work.サイズ = "3Byte固定"
@@ -993,7 +993,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "TIMESTAMP"
 		work.Framework型 = "System.DateTime"
-		work.type_class = 3
+		work.type_class = w_class.dt
 		work.size_spec = 0
 		work.説明 = "YYYY-MM-DD hh:mm:ss"
 		work.サイズ = "4Byte固定"
@@ -1003,7 +1003,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "TINYBLOB"
 		work.Framework型 = "System.Byte[]"
-		work.type_class = 5
+		work.type_class = w_class.bin
 		work.size_spec = 0
 		work.説明 = "バイナリ"
 		work.サイズ = "最大255Byte　桁数指定なし"
@@ -1013,7 +1013,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "TINYINT"
 		work.Framework型 = "System.Int16"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "1バイト符号付き整数"
 		work.サイズ = "8bit固定"
@@ -1023,7 +1023,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "TINYINT UNSIGNED"
 		work.Framework型 = "System.Byte"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "1バイト符号なし整数"
 		work.サイズ = "8bit固定"
@@ -1033,7 +1033,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "TINYTEXT"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 0
 		work.説明 = "文字列型"
 		work.サイズ = "最大255Byte　桁数指定なし"
@@ -1043,7 +1043,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "VARBINARY"
 		work.Framework型 = "System.Byte[]"
-		work.type_class = 5
+		work.type_class = w_class.bin
 		work.size_spec = 1
 		work.説明 = "可変長バイナリ"
 		work.サイズ = "Byte数指定"
@@ -1053,7 +1053,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "VARCHAR"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 1
 		work.説明 = "可変長文字列"
 		work.サイズ = "文字数指定"
@@ -1063,7 +1063,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "YEAR"
 		work.Framework型 = "System.Int32"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "年"
 		work.サイズ = "1Byte固定"
@@ -1096,7 +1096,7 @@ Public Class dbbase
 
 		work.型 = "BFILE"
 		work.Framework型 = "System.Byte[]"
-		work.type_class = 5
+		work.type_class = w_class.bin
 		work.size_spec = 0
 		work.説明 = "バイナリオブジェクト"
 		work.サイズ = "最大4GByte"
@@ -1106,7 +1106,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "BINARY_DOUBLE"
 		work.Framework型 = "System.Double"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.説明 = "倍精度浮動小数点型"
 		work.サイズ = "64bit"
 		work.範囲 = "負-1.79769313486231570E+308～-4.94065645841246544E-324 正4.94065645841246544E-324 から 1.79769313486231570E+308"
@@ -1115,7 +1115,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "BINARY_FLOAT"
 		work.Framework型 = "System.Single"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 1
 		work.説明 = "単精度浮動小数点"
 		work.サイズ = "32bit"
@@ -1125,7 +1125,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "BLOB"
 		work.Framework型 = "System.Byte[]"
-		work.type_class = 5
+		work.type_class = w_class.bin
 		work.size_spec = 0
 		work.説明 = "バイナリオブジェクト"
 		work.サイズ = "最大4GByte"
@@ -1135,7 +1135,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "CHAR"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 1
 		work.説明 = "文字列"
 		work.サイズ = "Byte指定"
@@ -1145,7 +1145,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "CLOB"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 0
 		work.説明 = "文字列"
 		work.サイズ = "最大4GByte"
@@ -1155,7 +1155,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "DATE"
 		work.Framework型 = "System.DateTime"
-		work.type_class = 3
+		work.type_class = w_class.dt
 		work.size_spec = 0
 		work.説明 = "YYYY-MM-DD"
 		work.サイズ = "10byte"
@@ -1165,7 +1165,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "LONG"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 0
 		work.説明 = "文字列"
 		work.サイズ = ""
@@ -1175,7 +1175,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "LONG RAW"
 		work.Framework型 = "System.Byte[]"
-		work.type_class = 5
+		work.type_class = w_class.bin
 		work.size_spec = 0
 		work.説明 = "バイナリデータ"
 		work.サイズ = ""
@@ -1185,7 +1185,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "NCHAR"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 1
 		work.説明 = "UNICODE文字列"
 		work.サイズ = "文字数指定"
@@ -1195,7 +1195,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "NCLOB"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 0
 		work.説明 = "UNICODE文字列"
 		work.サイズ = ""
@@ -1205,7 +1205,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "NUMBER"
 		work.Framework型 = "System.Decimal"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 1
 		work.説明 = "行程数または浮動小数点型 有効桁数指定と少数以下保持桁数指定"
 		work.サイズ = "最大精度は38"
@@ -1215,7 +1215,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "NVARCHAR2"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 1
 		work.説明 = "UNICODE文字列"
 		work.サイズ = "文字数指定"
@@ -1225,7 +1225,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "RAW"
 		work.Framework型 = "System.Byte[]"
-		work.type_class = 5
+		work.type_class = w_class.bin
 		work.size_spec = 1
 		work.説明 = "バイナリデータ"
 		work.サイズ = "最大255Byte"
@@ -1235,7 +1235,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "ROWID"
 		work.Framework型 = "System.Byte[]"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 1
 		work.説明 = ""
 		work.サイズ = ""
@@ -1245,7 +1245,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "TIMESTAMP"
 		work.Framework型 = "System.DateTime"
-		work.type_class = 3
+		work.type_class = w_class.dt
 		work.size_spec = 0
 		work.説明 = "YYYY-MM-DD"
 		work.サイズ = "10byte"
@@ -1255,7 +1255,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "VARCHAR"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 1
 		work.説明 = "文字列"
 		work.サイズ = "Bite数"
@@ -1265,7 +1265,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "VARCHAR2"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 1
 		work.説明 = "文字列"
 		work.サイズ = "Bite数"
@@ -1298,7 +1298,7 @@ Public Class dbbase
 		'bigserial 	自動増分8バイト整数 	プライマリーキーに使用する。 	
 		work.型 = "bigint"
 		work.Framework型 = "System.Int64"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "8バイト符号付き整数"
 		work.サイズ = "64bit固定"
@@ -1307,7 +1307,7 @@ Public Class dbbase
 		postg_d_type.Add(work)
 		work.型 = "bigserial"
 		work.Framework型 = "System.Int64"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "自動増分8バイト整数"
 		work.サイズ = "64bit固定"
@@ -1317,7 +1317,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "bit"
 		work.Framework型 = "System.Byte"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 2
 		work.説明 = "固定長ビット列"
 		work.サイズ = ""
@@ -1327,7 +1327,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "bit varying"
 		work.Framework型 = "System.Byte"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 2
 		work.説明 = "可変長ビット列"
 		work.サイズ = ""
@@ -1337,7 +1337,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "bool"
 		work.Framework型 = "System.Boolean"
-		work.type_class = 2
+		work.type_class = w_class.bool
 		work.size_spec = 0
 		work.説明 = "論理値（真/偽）(別名)"
 		work.サイズ = ""
@@ -1347,7 +1347,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "boolean"
 		work.Framework型 = "System.Boolean"
-		work.type_class = 2
+		work.type_class = w_class.bool
 		work.size_spec = 0
 		work.説明 = "論理値（真/偽）"
 		work.サイズ = ""
@@ -1357,7 +1357,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "box"
 		work.Framework型 = "System.Byte[]"
-		work.type_class = 0
+		work.type_class = w_class.none
 		work.size_spec = 0
 		work.説明 = "平面上の矩形"
 		work.サイズ = "32Byte固定"
@@ -1367,7 +1367,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "bytea"
 		work.Framework型 = "System.Byte[]"
-		work.type_class = 5
+		work.type_class = w_class.bin
 		work.size_spec = 0
 		work.説明 = "バイナリデータ（「バイトの配列（byte array）」）"
 		work.サイズ = ""
@@ -1377,7 +1377,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "char"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 1
 		work.説明 = "固定長文字列"
 		work.サイズ = "文字数指定 (別名)"
@@ -1387,7 +1387,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "character"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 1
 		work.説明 = "固定長文字列"
 		work.サイズ = "文字数指定"
@@ -1397,7 +1397,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "character varying"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 1
 		work.説明 = "可変長文字列"
 		work.サイズ = "文字数指定"
@@ -1407,7 +1407,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "cidr"
 		work.Framework型 = "System.String"
-		work.type_class = 0
+		work.type_class = w_class.none
 		work.size_spec = 0
 		work.説明 = "IPv4もしくはIPv6ネットワークアドレス"
 		work.サイズ = "7または19Byte"
@@ -1417,7 +1417,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "circle"
 		work.Framework型 = "System.String"
-		work.type_class = 0
+		work.type_class = w_class.none
 		work.size_spec = 0
 		work.説明 = "平面上の円"
 		work.サイズ = "24Byte固定"
@@ -1427,7 +1427,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "date"
 		work.Framework型 = "System.String"
-		work.type_class = 3
+		work.type_class = w_class.dt
 		work.size_spec = 0
 		work.説明 = "暦の日付（年月日）"
 		work.サイズ = ""
@@ -1437,7 +1437,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "decimal"
 		work.Framework型 = "System.Decimal"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 1
 		work.説明 = "精度の選択可能な高精度数値(別名)"
 		work.サイズ = ""
@@ -1447,7 +1447,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "double precision"
 		work.Framework型 = "System.Double"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "倍精度浮動小数点（8バイト）"
 		work.サイズ = "8byte固定　桁数指定なし"
@@ -1457,7 +1457,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "float4"
 		work.Framework型 = "System.Single"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "単精度浮動小数点（4バイト）(別名)"
 		work.サイズ = "4Byte"
@@ -1467,7 +1467,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "float8"
 		work.Framework型 = "System.Double"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "倍精度浮動小数点（8バイト）(別名)"
 		work.サイズ = "8byte固定　桁数指定なし"
@@ -1477,7 +1477,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "inet"
 		work.Framework型 = "System.String"
-		work.type_class = 0
+		work.type_class = w_class.none
 		work.size_spec = 0
 		work.説明 = "Pv4もしくはIPv6ホストアドレス"
 		work.サイズ = "7または19Byte"
@@ -1487,7 +1487,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "int2"
 		work.Framework型 = "System.Int16"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "2バイト符号付き整数(別名)"
 		work.サイズ = "2Byte固定　桁数指定なし"
@@ -1496,7 +1496,7 @@ Public Class dbbase
 		postg_d_type.Add(work)
 		work.型 = "int4"
 		work.Framework型 = "System.Int32"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "4バイト符号付き整数(別名)"
 		work.サイズ = "32Bit固定"
@@ -1505,7 +1505,7 @@ Public Class dbbase
 		postg_d_type.Add(work)
 		work.型 = "int8"
 		work.Framework型 = "System.Int64"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "8バイト符号付き整数(別名)"
 		work.サイズ = "64bit固定"
@@ -1515,7 +1515,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "integer"
 		work.Framework型 = "System.Int32"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "4バイト符号付き整数"
 		work.サイズ = "32Bit固定"
@@ -1525,7 +1525,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "interval"
 		work.Framework型 = "System.String"
-		work.type_class = 0
+		work.type_class = w_class.none
 		work.size_spec = 1
 		work.説明 = "時間間隔"
 		work.サイズ = ""
@@ -1535,7 +1535,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "json"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 0
 		work.説明 = "テキストのJSONデータ"
 		work.サイズ = ""
@@ -1545,7 +1545,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "jsonb"
 		work.Framework型 = "System.Byte[]"
-		work.type_class = 5
+		work.type_class = w_class.bin
 		work.size_spec = 0
 		work.説明 = "バイナリのJSONデータ"
 		work.サイズ = ""
@@ -1555,7 +1555,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "line"
 		work.Framework型 = "System.String"
-		work.type_class = 0
+		work.type_class = w_class.none
 		work.size_spec = 0
 		work.説明 = "平面上の無限線"
 		work.サイズ = "16Byte固定"
@@ -1565,7 +1565,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "lseg"
 		work.Framework型 = "System.String"
-		work.type_class = 0
+		work.type_class = w_class.none
 		work.size_spec = 0
 		work.説明 = "平面上の線分"
 		work.サイズ = "32Byte固定"
@@ -1575,7 +1575,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "macaddr"
 		work.Framework型 = "System.String"
-		work.type_class = 5
+		work.type_class = w_class.bin
 		work.size_spec = 0
 		work.説明 = "MAC（Media Access Control）アドレス"
 		work.サイズ = "6Byte"
@@ -1585,7 +1585,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "macaddr8"
 		work.Framework型 = "System.String"
-		work.type_class = 5
+		work.type_class = w_class.bin
 		work.size_spec = 0
 		work.説明 = "MAC (Media Access Control) アドレス (EUI-64 形式)"
 		work.サイズ = "8Byte"
@@ -1595,7 +1595,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "money"
 		work.Framework型 = "System.Decimal"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "貨幣金額"
 		work.サイズ = ""
@@ -1605,7 +1605,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "numeric"
 		work.Framework型 = "System.Decimal"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 1
 		work.説明 = "精度の選択可能な高精度数値"
 		work.サイズ = ""
@@ -1615,7 +1615,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "path"
 		work.Framework型 = "System.String"
-		work.type_class = 0
+		work.type_class = w_class.none
 		work.size_spec = 0
 		work.説明 = "平面上の幾何学的経路"
 		work.サイズ = "16+16nByte"
@@ -1625,7 +1625,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "pg_lsn"
 		work.Framework型 = "System.Decimal"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "PostgreSQLログシーケンス番号"
 		work.サイズ = ""
@@ -1635,7 +1635,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "pg_snapshot"
 		work.Framework型 = "System.Decimal"
-		work.type_class = 0
+		work.type_class = w_class.none
 		work.size_spec = 0
 		work.説明 = "ユーザレベルのトランザクションIDスナップショット"
 		work.サイズ = ""
@@ -1645,7 +1645,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "point"
 		work.Framework型 = "System.String"
-		work.type_class = 0
+		work.type_class = w_class.none
 		work.size_spec = 0
 		work.説明 = "平面上の幾何学的点"
 		work.サイズ = "16Byte固定"
@@ -1655,7 +1655,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "polygon"
 		work.Framework型 = "System.String"
-		work.type_class = 0
+		work.type_class = w_class.none
 		work.size_spec = 0
 		work.説明 = "平面上の閉じた幾何学的経路"
 		work.サイズ = "40+16n"
@@ -1665,7 +1665,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "real"
 		work.Framework型 = "System.Single"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "単精度浮動小数点（4バイト）"
 		work.サイズ = "4Byte"
@@ -1674,7 +1674,7 @@ Public Class dbbase
 		postg_d_type.Add(work)
 		work.型 = "serial8"
 		work.Framework型 = "System.Int64"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "自動増分8バイト整数(別名)"
 		work.サイズ = "64bit固定"
@@ -1684,7 +1684,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "smallint"
 		work.Framework型 = "System.Int16"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "2バイト符号付き整数"
 		work.サイズ = "2Byte固定　桁数指定なし"
@@ -1694,7 +1694,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "smallserial"
 		work.Framework型 = "System.Int16"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "自動増分2バイト整数"
 		work.サイズ = "2Byte"
@@ -1704,7 +1704,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "serial"
 		work.Framework型 = "System.Int32"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "自動増分4バイト整数"
 		work.サイズ = "4Byte"
@@ -1714,7 +1714,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "serial2"
 		work.Framework型 = "System.Int16"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "自動増分2バイト整数(別名)"
 		work.サイズ = "2Byte"
@@ -1724,7 +1724,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "serial4"
 		work.Framework型 = "System.Int32"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "自動増分4バイト整数(別名)"
 		work.サイズ = "4Byte"
@@ -1733,7 +1733,7 @@ Public Class dbbase
 		postg_d_type.Add(work)
 		work.型 = "serial8"
 		work.Framework型 = "System.Int64"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 0
 		work.説明 = "自動増分8バイト整数(別名)"
 		work.サイズ = "64bit固定"
@@ -1743,7 +1743,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "text"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 0
 		work.説明 = "可変長文字列"
 		work.サイズ = ""
@@ -1753,7 +1753,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "time"
 		work.Framework型 = "System.String"
-		work.type_class = 3
+		work.type_class = w_class.dt
 		work.size_spec = 2
 		work.説明 = "時刻（時間帯なし）"
 		work.サイズ = ""
@@ -1763,7 +1763,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "timetz"
 		work.Framework型 = "System.String"
-		work.type_class = 3
+		work.type_class = w_class.dt
 		work.size_spec = 2
 		work.説明 = "時間帯付き時刻"
 		work.サイズ = ""
@@ -1773,7 +1773,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "timestamp"
 		work.Framework型 = "System.String"
-		work.type_class = 3
+		work.type_class = w_class.dt
 		work.size_spec = 2
 		work.説明 = "日付と時刻（時間帯なし）"
 		work.サイズ = ""
@@ -1783,7 +1783,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "timestamptz"
 		work.Framework型 = "System.String"
-		work.type_class = 3
+		work.type_class = w_class.dt
 		work.size_spec = 2
 		work.説明 = "時間帯付き日付と時刻"
 		work.サイズ = ""
@@ -1793,7 +1793,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "tsquery"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 0
 		work.説明 = "テキスト検索問い合わせ"
 		work.サイズ = ""
@@ -1803,7 +1803,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "tsvector"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 0
 		work.説明 = "テキスト検索文書"
 		work.サイズ = ""
@@ -1813,7 +1813,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "txid_snapshot"
 		work.Framework型 = "System.String"
-		work.type_class = 0
+		work.type_class = w_class.none
 		work.size_spec = 0
 		work.説明 = "ユーザレベルのトランザクションIDスナップショット(廃止予定。pg_snapshotを参照)"
 		work.サイズ = ""
@@ -1823,7 +1823,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "uuid"
 		work.Framework型 = "System.String"
-		work.type_class = 0
+		work.type_class = w_class.none
 		work.size_spec = 0
 		work.説明 = "汎用一意識別子"
 		work.サイズ = ""
@@ -1833,7 +1833,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "varbit"
 		work.Framework型 = "System.Byte"
-		work.type_class = 1
+		work.type_class = w_class.num
 		work.size_spec = 1
 		work.説明 = "可変長ビット列 (別名)"
 		work.サイズ = ""
@@ -1843,7 +1843,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "varchar"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 1
 		work.説明 = "可変長文字列(別名)"
 		work.サイズ = "文字数指定"
@@ -1853,7 +1853,7 @@ Public Class dbbase
 		work.init()
 		work.型 = "xml"
 		work.Framework型 = "System.String"
-		work.type_class = 4
+		work.type_class = w_class.str
 		work.size_spec = 0
 		work.説明 = "XMLデータ"
 		work.サイズ = ""

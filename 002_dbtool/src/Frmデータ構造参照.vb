@@ -753,7 +753,7 @@ Public Class Frmデータ構造参照
                                 ' Values of type class 5 show the placeholder 表示不可 instead of
                                 ' their content. NULL shows the word "Null", so it looks the same
                                 ' as a stored string "Null".
-                                If db_type.type_class = 5 Then
+                                If db_type.type_class = w_class.bin Then
                                     str = "表示不可"
                                 Else
                                     str = dbdr.GetValue(i).ToString()

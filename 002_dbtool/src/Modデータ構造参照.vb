@@ -465,15 +465,15 @@ Module Modデータ構造参照
                 type = get_data_type(col.C_FRAMEWORK_TYPE)
                 ret = ret & Space(8) & "oneline." & col.C_COLUMN_NAME
                 ret = ret & " = "
-                If type.type_class = 1 Then
+                If type.type_class = w_class.num Then
                     ret = ret & "Cdec(reader(" & Chr(34) & col.C_COLUMN_NAME & Chr(34) & "))"
-                ElseIf type.type_class = 2 Then
+                ElseIf type.type_class = w_class.bool Then
                     ret = ret & "Cbool(reader(" & Chr(34) & col.C_COLUMN_NAME & Chr(34) & "))"
-                ElseIf type.type_class = 3 Then
+                ElseIf type.type_class = w_class.dt Then
                     ret = ret & "Cdate(reader(" & Chr(34) & col.C_COLUMN_NAME & Chr(34) & "))"
-                ElseIf type.type_class = 4 Then
+                ElseIf type.type_class = w_class.str Then
                     ret = ret & "Cstr(reader(" & Chr(34) & col.C_COLUMN_NAME & Chr(34) & "))"
-                ElseIf type.type_class = 5 Then
+                ElseIf type.type_class = w_class.bin Then
                     ret = ret & "reader(" & Chr(34) & col.C_COLUMN_NAME & Chr(34) & ")"
                 Else
                     ret = ret & "reader(" & Chr(34) & col.C_COLUMN_NAME & Chr(34) & ")"
@@ -516,15 +516,15 @@ Module Modデータ構造参照
                     ret = ret & vbNewLine
                     ret = ret & Space(8) & "primary_key." & index.I_COLUMN_NAME
                     ret = ret & " = "
-                    If type_d.type_class = 1 Then
+                    If type_d.type_class = w_class.num Then
                         ret = ret & "Cdec(reader(" & Chr(34) & col.C_COLUMN_NAME & Chr(34) & "))"
-                    ElseIf type_d.type_class = 2 Then
+                    ElseIf type_d.type_class = w_class.bool Then
                         ret = ret & "Cbool(reader(" & Chr(34) & col.C_COLUMN_NAME & Chr(34) & "))"
-                    ElseIf type_d.type_class = 3 Then
+                    ElseIf type_d.type_class = w_class.dt Then
                         ret = ret & "Cdate(reader(" & Chr(34) & col.C_COLUMN_NAME & Chr(34) & "))"
-                    ElseIf type_d.type_class = 4 Then
+                    ElseIf type_d.type_class = w_class.str Then
                         ret = ret & "Cstr(reader(" & Chr(34) & col.C_COLUMN_NAME & Chr(34) & "))"
-                    ElseIf type_d.type_class = 5 Then
+                    ElseIf type_d.type_class = w_class.bin Then
                         ret = ret & "reader(" & Chr(34) & col.C_COLUMN_NAME & Chr(34) & ")"
                     Else
                         ret = ret & "reader(" & Chr(34) & col.C_COLUMN_NAME & Chr(34) & ")"
@@ -616,15 +616,15 @@ Module Modデータ構造参照
                 End If
                 col = m_column(cnt)
                 type = get_data_type(col.C_FRAMEWORK_TYPE)
-                If type.type_class = 1 Then
+                If type.type_class = w_class.num Then
                     ret = ret & Chr(34) & " & oneline." & col.C_COLUMN_NAME & ".ToString"
-                ElseIf type.type_class = 2 Then
+                ElseIf type.type_class = w_class.bool Then
                     ret = ret & Chr(34) & " & oneline." & col.C_COLUMN_NAME & ".ToString"
-                ElseIf type.type_class = 3 Then
+                ElseIf type.type_class = w_class.dt Then
                     ret = ret & "'" & Chr(34) & " & oneline." & col.C_COLUMN_NAME & " & " & Chr(34) & "'" & Chr(34)
-                ElseIf type.type_class = 4 Then
+                ElseIf type.type_class = w_class.str Then
                     ret = ret & "'" & Chr(34) & " & oneline." & col.C_COLUMN_NAME & " & " & Chr(34) & "'" & Chr(34)
-                ElseIf type.type_class = 5 Then
+                ElseIf type.type_class = w_class.bin Then
                     ret = ret & "'" & Chr(34) & " & oneline." & col.C_COLUMN_NAME & " & " & Chr(34) & "'" & Chr(34)
                 Else
                     ret = ret & "'" & Chr(34) & " & oneline." & col.C_COLUMN_NAME & " & " & Chr(34) & "'" & Chr(34)
@@ -701,15 +701,15 @@ Module Modデータ構造参照
                     ret = ret & Space(12) & "sql &= " & Chr(34) & ",["
                 End If
                 ret = ret & col.C_COLUMN_NAME & "] = "
-                If type.type_class = 1 Then
+                If type.type_class = w_class.num Then
                     ret = ret & Chr(34) & " & oneline." & col.C_COLUMN_NAME & ".ToString"
-                ElseIf type.type_class = 2 Then
+                ElseIf type.type_class = w_class.bool Then
                     ret = ret & Chr(34) & " & oneline." & col.C_COLUMN_NAME & ".ToString"
-                ElseIf type.type_class = 3 Then
+                ElseIf type.type_class = w_class.dt Then
                     ret = ret & "'" & Chr(34) & " & oneline." & col.C_COLUMN_NAME & " & " & Chr(34) & "'" & Chr(34)
-                ElseIf type.type_class = 4 Then
+                ElseIf type.type_class = w_class.str Then
                     ret = ret & "'" & Chr(34) & " & oneline." & col.C_COLUMN_NAME & " & " & Chr(34) & "'" & Chr(34)
-                ElseIf type.type_class = 5 Then
+                ElseIf type.type_class = w_class.bin Then
                     ret = ret & "'" & Chr(34) & " & oneline." & col.C_COLUMN_NAME & " & " & Chr(34) & "'" & Chr(34)
                 Else
                     ret = ret & "'" & Chr(34) & " & oneline." & col.C_COLUMN_NAME & " & " & Chr(34) & "'" & Chr(34)
@@ -735,15 +735,15 @@ Module Modデータ構造参照
                         col_chk = get_column(index.I_COLUMN_NAME)
                         ret = ret & col_chk.C_COLUMN_NAME & "] = "
                         type_chk = get_data_type(col_chk.C_FRAMEWORK_TYPE)
-                        If type_chk.type_class = 1 Then
+                        If type_chk.type_class = w_class.num Then
                             ret = ret & Chr(34) & " & primarykey." & col_chk.C_COLUMN_NAME & ".ToString"
-                        ElseIf type_chk.type_class = 2 Then
+                        ElseIf type_chk.type_class = w_class.bool Then
                             ret = ret & Chr(34) & " & primarykey." & col_chk.C_COLUMN_NAME & ".ToString"
-                        ElseIf type_chk.type_class = 3 Then
+                        ElseIf type_chk.type_class = w_class.dt Then
                             ret = ret & "'" & Chr(34) & " & primarykey." & col_chk.C_COLUMN_NAME & " & " & Chr(34) & "'" & Chr(34)
-                        ElseIf type_chk.type_class = 4 Then
+                        ElseIf type_chk.type_class = w_class.str Then
                             ret = ret & "'" & Chr(34) & " & primarykey." & col_chk.C_COLUMN_NAME & " & " & Chr(34) & "'" & Chr(34)
-                        ElseIf type_chk.type_class = 5 Then
+                        ElseIf type_chk.type_class = w_class.bin Then
                             ret = ret & "'" & Chr(34) & " & primarykey." & col_chk.C_COLUMN_NAME & " & " & Chr(34) & "'" & Chr(34)
                         Else
                             ret = ret & "'" & Chr(34) & " & primarykey." & col_chk.C_COLUMN_NAME & " & " & Chr(34) & "'" & Chr(34)
@@ -828,15 +828,15 @@ Module Modデータ構造参照
                         col = get_column(index.I_COLUMN_NAME)
                         ret = ret & col.C_COLUMN_NAME & "] = "
                         type = get_data_type(col.C_FRAMEWORK_TYPE)
-                        If type.type_class = 1 Then
+                        If type.type_class = w_class.num Then
                             ret = ret & Chr(34) & " & primarykey." & col.C_COLUMN_NAME & ".ToString"
-                        ElseIf type.type_class = 2 Then
+                        ElseIf type.type_class = w_class.bool Then
                             ret = ret & Chr(34) & " & primarykey." & col.C_COLUMN_NAME & ".ToString"
-                        ElseIf type.type_class = 3 Then
+                        ElseIf type.type_class = w_class.dt Then
                             ret = ret & "'" & Chr(34) & " & primarykey." & col.C_COLUMN_NAME & " & " & Chr(34) & "'" & Chr(34)
-                        ElseIf type.type_class = 4 Then
+                        ElseIf type.type_class = w_class.str Then
                             ret = ret & "'" & Chr(34) & " & primarykey." & col.C_COLUMN_NAME & " & " & Chr(34) & "'" & Chr(34)
-                        ElseIf type.type_class = 5 Then
+                        ElseIf type.type_class = w_class.bin Then
                             ret = ret & "'" & Chr(34) & " & primarykey." & col.C_COLUMN_NAME & " & " & Chr(34) & "'" & Chr(34)
                         Else
                             ret = ret & "'" & Chr(34) & " & primarykey." & col.C_COLUMN_NAME & " & " & Chr(34) & "'" & Chr(34)
@@ -1305,11 +1305,11 @@ Module Modデータ構造参照
 
                         column = get_column(reader.GetName(cnt_column))
                         type = get_DBd_type(m_DB.database, column.C_TYPE_NAME)
-                        If type.type_class = 3 Then
+                        If type.type_class = w_class.dt Then
 
                             otxt = otxt & """" & reader.GetValue(cnt_column).ToString() & """"
 
-                        ElseIf type.type_class = 4 Then
+                        ElseIf type.type_class = w_class.str Then
 
                             otxt = otxt & """" & cnvcsvtext(reader.GetValue(cnt_column).ToString()) & """"
 
@@ -1464,20 +1464,20 @@ Module Modデータ構造参照
                             type = get_DBd_type(m_DB.database, column.C_TYPE_NAME)
                             type_d = get_data_type(type.Framework型)
 
-                            If type_d.type_class = 3 Or type_d.type_class = 4 Then
+                            If type_d.type_class = w_class.dt Or type_d.type_class = w_class.str Then
                                 sql = sql & "'"
                             End If
 
                             For cnt3 = 0 To field.Length - 1
                                 If data_column(cnt3) = index_column(cnt2) Then
-                                    If type_d.type_class = 5 Then
+                                    If type_d.type_class = w_class.bin Then
                                         sql = sql & "0x"
                                     End If
                                     sql = sql & data_value(cnt3).Replace("'", "''")
                                     Exit For
                                 End If
                             Next
-                            If type_d.type_class = 3 Or type_d.type_class = 4 Then
+                            If type_d.type_class = w_class.dt Or type_d.type_class = w_class.str Then
                                 sql = sql & "'"
                             End If
                         Next
@@ -1505,13 +1505,13 @@ Module Modデータ構造参照
                                     type = get_DBd_type(m_DB.database, column.C_TYPE_NAME)
                                     type_d = get_data_type(type.Framework型)
 
-                                    If type_d.type_class = 3 Or type_d.type_class = 4 Then
+                                    If type_d.type_class = w_class.dt Or type_d.type_class = w_class.str Then
                                         sql = sql & "'"
-                                    ElseIf type_d.type_class = 5 Then
+                                    ElseIf type_d.type_class = w_class.bin Then
                                         sql = sql & "0x"
                                     End If
                                     sql = sql & data_value(cnt2).Replace("'", "''")
-                                    If type_d.type_class = 3 Or type_d.type_class = 4 Then
+                                    If type_d.type_class = w_class.dt Or type_d.type_class = w_class.str Then
                                         sql = sql & "'"
                                     End If
                                 Next
@@ -1531,13 +1531,13 @@ Module Modデータ構造参照
                                     type = get_DBd_type(m_DB.database, column.C_TYPE_NAME)
                                     type_d = get_data_type(type.Framework型)
 
-                                    If type_d.type_class = 3 Or type_d.type_class = 4 Then
+                                    If type_d.type_class = w_class.dt Or type_d.type_class = w_class.str Then
                                         sql = sql & "'"
                                     End If
 
                                     For cnt3 = 0 To field.Length - 1
                                         If data_column(cnt3) = index_column(cnt2) Then
-                                            If type_d.type_class = 5 Then
+                                            If type_d.type_class = w_class.bin Then
                                                 sql = sql & "0x"
                                             End If
                                             sql = sql & data_value(cnt3).Replace("'", "''")
@@ -1545,7 +1545,7 @@ Module Modデータ構造参照
                                         End If
                                     Next
 
-                                    If type_d.type_class = 3 Or type_d.type_class = 4 Then
+                                    If type_d.type_class = w_class.dt Or type_d.type_class = w_class.str Then
                                         sql = sql & "'"
                                     End If
                                 Next
@@ -1577,13 +1577,13 @@ Module Modデータ構造参照
                                     type_d = get_data_type(type.Framework型)
 
 
-                                    If type_d.type_class = 3 Or type_d.type_class = 4 Then
+                                    If type_d.type_class = w_class.dt Or type_d.type_class = w_class.str Then
                                         fsql = fsql & "'"
-                                    ElseIf type_d.type_class = 5 Then
+                                    ElseIf type_d.type_class = w_class.bin Then
                                         fsql = fsql & "0x"
                                     End If
                                     fsql = fsql & data_value(cnt2).Replace("'", "''")
-                                    If type_d.type_class = 3 Or type_d.type_class = 4 Then
+                                    If type_d.type_class = w_class.dt Or type_d.type_class = w_class.str Then
                                         fsql = fsql & "'"
                                     End If
                                 Next
@@ -1613,9 +1613,9 @@ Module Modデータ構造参照
         Dim num As Decimal
         Dim flag As Boolean
 
-        If type_class = 3 Or type_class = 4 Then
+        If type_class = w_class.dt Or type_class = w_class.str Then
             Return True
-        ElseIf type_class = 5 Then
+        ElseIf type_class = w_class.bin Then
             Dim hex As String = value
             If hex.StartsWith("0x", StringComparison.OrdinalIgnoreCase) Then
                 hex = hex.Substring(2)
