@@ -2042,7 +2042,6 @@ Public Class dbbase
 				gplib.gpbase.error_log(errmsg)
 			End If
 			DBopen = False
-		Finally
 		End Try
 
 	End Function
@@ -2059,10 +2058,7 @@ Public Class dbbase
 		' connection cannot run another command. It returns Nothing when the query raises an
 		' OdbcException, and the error and SQL are logged.
 		Dim dcmd As OdbcCommand
-		Dim dbsdr As OdbcDataReader
 		Dim errmsg As String
-		dbsdr = Nothing
-		Dim reader As OdbcDataReader = Nothing
 
 		dcmd = dbcn.CreateCommand
 
@@ -2071,15 +2067,11 @@ Public Class dbbase
 		' full exports finish.
 		dcmd.CommandTimeout = 30000
 		Try
-			dbsdr = dcmd.ExecuteReader()
-			reader = dbsdr
-			Return reader
+			Return dcmd.ExecuteReader()
 		Catch ex As OdbcException
 			errmsg = ex.GetBaseException.Message & ";SQL=" & sql
 			gplib.gpbase.error_log(errmsg)
-			Return reader
-		Finally
-
+			Return Nothing
 		End Try
 
 	End Function
@@ -2095,10 +2087,7 @@ Public Class dbbase
 		' Same contract as DBread, but it asks the provider for at most one row, with a 60-second
 		' timeout. It is meant for counts and single-row probes.
 		Dim dcmd As OdbcCommand
-		Dim dbsdr As OdbcDataReader
 		Dim errmsg As String
-		dbsdr = Nothing
-		Dim reader As OdbcDataReader = Nothing
 
 		dcmd = dbcn.CreateCommand
 
@@ -2106,15 +2095,11 @@ Public Class dbbase
 		dcmd.CommandTimeout = 60
 		Try
 			' SingleRow is a hint. Callers read only the first row regardless.
-			dbsdr = dcmd.ExecuteReader(CommandBehavior.SingleRow)
-			reader = dbsdr
-			Return reader
+			Return dcmd.ExecuteReader(CommandBehavior.SingleRow)
 		Catch ex As OdbcException
 			errmsg = ex.GetBaseException.Message & ";SQL=" & sql
 			gplib.gpbase.error_log(errmsg)
-			Return reader
-		Finally
-
+			Return Nothing
 		End Try
 
 	End Function
@@ -2151,8 +2136,6 @@ Public Class dbbase
 			errmsg = ex.GetBaseException.Message & ";SQL=" & sql & ";結果：" & res.ToString
 			gplib.gpbase.error_log(errmsg)
 			DBexcute = False
-		Finally
-
 		End Try
 	End Function
 	''' <summary>
@@ -2350,7 +2333,7 @@ Public Class dbbase
 		' same rule as Get_table_line_counts.
 		sql = "SELECT TOP 1 * FROM [" & Replace(tablename, "]", "]]") & "]"
 		reader = DBoneread(dbcn, sql)
-		If reader Is Nothing = False Then
+		If reader IsNot Nothing Then
 			' GetFieldType needs no Read, so this works even when the table has no rows.
 			Try
 				Framework_type = reader.GetFieldType(COLUMN_index).ToString
@@ -2372,16 +2355,11 @@ Public Class dbbase
 		' names, and each following line holds one row. It returns True only when the query ran,
 		' had at least one column, and the file was written.
 		Dim reader As OdbcDataReader
-		Dim frame_type As String
-		Dim field_name As String
 		Dim field_value As String
 		Dim intext As String
 		Dim col As Integer
-		Dim filename, filepath As String
 		' Encoding.Default is the system ANSI code page on .NET Framework, not UTF-8.
 		Dim enc As System.Text.Encoding = System.Text.Encoding.Default
-		filename = System.IO.Path.GetFileName(fullpathfilename)
-		filepath = System.IO.Path.GetDirectoryName(fullpathfilename)
 
 		db_outtext = False
 
@@ -2399,9 +2377,7 @@ Public Class dbbase
 							If col <> 0 Then
 								intext &= ","
 							End If
-							field_name = reader.GetName(col)
-							frame_type = reader.GetFieldType(col).ToString
-							intext &= field_name
+							intext &= reader.GetName(col)
 						Next
 						sr.WriteLine(intext)
 
@@ -2411,12 +2387,6 @@ Public Class dbbase
 								If col <> 0 Then
 									intext &= ","
 								End If
-								frame_type = reader.GetFieldType(col).ToString
-
-								If frame_type = "" Then
-								ElseIf frame_type = "1" Then
-								End If
-
 								' A value with a comma, a quote or a line break is quoted, its
 								' quotes doubled, so that it stays one field.
 								field_value = reader.GetValue(col).ToString
