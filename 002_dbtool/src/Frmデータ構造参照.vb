@@ -1,7 +1,5 @@
 Imports System.ComponentModel
 Imports gplib.gpbase
-Imports gplib.gpstr
-Imports gplib.gpdate
 Imports dblib
 Imports dblib.dbbase
 Imports gplib.ListViewItemComparer
@@ -171,11 +169,10 @@ Public Class Frmデータ構造参照
         ' throws when the file or the association is missing. Mono opens no document itself, so
         ' there xdg-open finds the program for it.
         Dim filepath As String = gplib.gpbase.man_path & "\" & gplib.gpbase.prog_name & ".odt"
-        Dim ret As System.Diagnostics.Process
         If Environment.OSVersion.Platform = PlatformID.Unix Then
-            ret = System.Diagnostics.Process.Start("xdg-open", """" & filepath.Replace("\", "/") & """")
+            System.Diagnostics.Process.Start("xdg-open", """" & filepath.Replace("\", "/") & """")
         Else
-            ret = System.Diagnostics.Process.Start(filepath)
+            System.Diagnostics.Process.Start(filepath)
         End If
     End Sub
 
@@ -734,10 +731,8 @@ Public Class Frmデータ構造参照
                     ' which is why the sorter's first mode is Integer.
                     data_list.Columns.Add("NO.", 60, HorizontalAlignment.Left)
                     If dbdr.FieldCount > 0 Then
-                        Dim fld_count As Integer = 0
                         For i = 0 To dbdr.FieldCount - 1
-                            data_list.Columns.Add(dbdr.GetName(fld_count), 80, HorizontalAlignment.Left)
-                            fld_count = fld_count + 1
+                            data_list.Columns.Add(dbdr.GetName(i), 80, HorizontalAlignment.Left)
                         Next
                     End If
                     Dim line_count As Integer = 0
@@ -775,7 +770,6 @@ Public Class Frmデータ構造参照
     Private Function set_whereorderby(tablename As String) As String
         Dim ret As String
         Dim db_index As DB_index
-        Dim idx As Integer
         Dim idxitem As Integer
         Dim idxchk As Boolean = False
         ' This reads the text box itself, not m_data.SQLWHERE, so unvalidated typing is already

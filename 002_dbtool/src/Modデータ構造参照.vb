@@ -1076,7 +1076,6 @@ Module Modデータ構造参照
             Dim index As DB_index
             Dim cnt_pk As Integer
 
-            cnt2 = 0
             cnt_pk = 0
             For cnt2 = 0 To m_index.Count - 1
                 index = m_index(cnt2)
@@ -1592,9 +1591,8 @@ Module Modデータ構造参照
                             End If
 
                             READER.Close()
-                            Dim result As Boolean
 
-                            result = DBexcute(m_dbcn, sql, False)
+                            DBexcute(m_dbcn, sql, False)
                         End If
 
                         m_dbcn.Close()
@@ -1628,7 +1626,6 @@ Module Modデータ構造参照
 
     Public Sub tabledatadelete()
         Dim str_o As String
-        Dim result As Boolean
 
         str_o = "DELETE FROM [" & m_tablename & "]"
 
@@ -1639,7 +1636,7 @@ Module Modデータ構造参照
         If DBopen(m_dbcn, m_DB.connectstr, False, "") = False Then
             MsgBox("データベースに接続出来ないため処理できません")
         Else
-            result = DBexcute(m_dbcn, str_o, False)
+            DBexcute(m_dbcn, str_o, False)
 
 
             m_dbcn.Close()
