@@ -54,7 +54,7 @@ namespace gplib
             }
         }
 
-        public ListViewItemComparer.ComparerMode[] ColumnModes
+        public ComparerMode[] ColumnModes
         {
             set
             {

@@ -113,11 +113,10 @@ namespace gplib
         {
             FileStream ansfile = new System.IO.FileStream(textfilename, FileMode.Open, FileAccess.Read);
             // The buffer matches the file length, so an empty file yields ASCII.
-            byte[] worktext = new byte[((int)((ansfile.Length-1) + 1))];
+            byte[] worktext = new byte[ansfile.Length];
             ansfile.Read(worktext, 0, worktext.Length);
             ansfile.Close();
-            Encoding result0 = GetCode(worktext);
-            return result0;
+            return GetCode(worktext);
         }
 
         public static Encoding GetCode(byte[] bytes)
@@ -143,7 +142,7 @@ namespace gplib
                 // stands at an odd index, so "AB" as 41 00 42 00 matches at index 1, and
                 // big-endian at an even one, as 00 41 00 42 at index 0. If no such pair exists,
                 // null is returned below and no Japanese test runs.
-                if ((b1 <= 0x06 || b1 == 0x7F || b1 == 0xFF) && b1 != (byte)0x1B)
+                if ((b1 <= 0x06 || b1 == 0x7F || b1 == 0xFF) && b1 != 0x1B)
                 {
                     unicode = true;
                     if (b1 == 0x00 && i < len - 1 && bytes[i + 1] <= 0x7F)
