@@ -1,16 +1,13 @@
 using System.Drawing;
-using System.Runtime.CompilerServices;
 using System.Windows.Forms;
-using Microsoft.VisualBasic.CompilerServices;
 
 namespace gplib
 {
-    [global::Microsoft.VisualBasic.CompilerServices.DesignerGenerated()]
     public class msgwaiting : System.Windows.Forms.Form
     {
-        private System.Windows.Forms.Label _lab_waitingmsg;
-        private System.Windows.Forms.Panel _Panel1;
-        private System.Windows.Forms.Label _lab_processing;
+        internal System.Windows.Forms.Label lab_waitingmsg;
+        internal System.Windows.Forms.Panel Panel1;
+        internal System.Windows.Forms.Label lab_processing;
 
         public msgwaiting()
         {
@@ -52,7 +49,7 @@ namespace gplib
             // lab_waitingmsg
             // 
             this.lab_waitingmsg.AutoSize = true;
-            this.lab_waitingmsg.Font = new System.Drawing.Font("MS UI Gothic", 14.25f, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(128));
+            this.lab_waitingmsg.Font = new System.Drawing.Font("MS UI Gothic", 14.25f, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
             this.lab_waitingmsg.Location = new System.Drawing.Point(33, 46);
             this.lab_waitingmsg.Name = "lab_waitingmsg";
             this.lab_waitingmsg.Size = new System.Drawing.Size(190, 19);
@@ -71,7 +68,7 @@ namespace gplib
             // 
             // lab_processing
             // 
-            lab_processing.Font = new System.Drawing.Font("MS UI Gothic", 12f, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(128));
+            lab_processing.Font = new System.Drawing.Font("MS UI Gothic", 12f, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
             lab_processing.Location = new System.Drawing.Point(5, 7);
             lab_processing.Name = "lab_processing";
             lab_processing.Size = new System.Drawing.Size(240, 19);
@@ -92,45 +89,6 @@ namespace gplib
             this.ResumeLayout(false);
             this.PerformLayout();
 
-        }
-
-        internal virtual System.Windows.Forms.Label lab_waitingmsg
-        {
-            get
-            {
-                return _lab_waitingmsg;
-            }
-            [MethodImpl(MethodImplOptions.Synchronized)]
-            set
-            {
-                _lab_waitingmsg = value;
-            }
-        }
-
-        internal virtual System.Windows.Forms.Panel Panel1
-        {
-            get
-            {
-                return _Panel1;
-            }
-            [MethodImpl(MethodImplOptions.Synchronized)]
-            set
-            {
-                _Panel1 = value;
-            }
-        }
-
-        internal virtual System.Windows.Forms.Label lab_processing
-        {
-            get
-            {
-                return _lab_processing;
-            }
-            [MethodImpl(MethodImplOptions.Synchronized)]
-            set
-            {
-                _lab_processing = value;
-            }
         }
     }
 }
